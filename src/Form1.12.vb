@@ -1,0 +1,235 @@
+Imports System.IO
+Imports AllMyPapers.X9Lib
+Imports System.Runtime.InteropServices
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+#Region "Declarations and some XML access code"
+
+
+#End Region
+
+#Region "Convert With Credit - code"
+
+    Private Sub btnConvertWithCredit_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConvertWithCredit.Click
+
+        ' We will pass this stuff... bad form in .net
+        Dim CannedCharType As Integer
+        Dim CannedOrder As Integer
+        Dim CannedTIFFOrder As Boolean
+        Dim convertImages As Integer
+        Dim convertNonABA As Integer
+
+        If T_FileName.Text.Length > 0 Then
+
+            ' SelectedIndex is zero-based, so the first list entry is passed as 1; with nothing
+            ' selected the value becomes 0.
+            CannedCharType = C_Encoding.SelectedIndex + 1
+            CannedOrder = C_ByteOrder.SelectedIndex + 1
+            ' True only when the second entry is chosen; the first entry or no selection both give
+            ' False.
+            CannedTIFFOrder = (C_TIFFByteOrder.SelectedIndex = 1)
+            Dim strErrorReport As String = ""
+            Dim nResults As Integer
+            Dim nErrorCount As Integer
+            Dim strFirstNonAbaTiff As String
+
+            ' Stays 0 until the call below returns; it becomes 1 whether the conversion succeeded
+            ' or failed.
+            g_nActiveOperationResult = 0
+
+            ' convert related options
+
+            If B_ConvertImages.Checked = True Then
+                convertImages = 1
+            Else
+                convertImages = 0
+            End If
+
+            If B_RepairImages.Checked = True Then
+                ' Set on every run because ax9obj is shared across clicks, so the previous run's
+                ' choice would otherwise carry over.
+                ax9obj.RepairImages = True
+            Else
+                ax9obj.RepairImages = False 'default
+            End If
+
+            If ax9obj.RepairImages = True Then
+            End If
+
+            If B_ConvertNonABAtoCredit.Checked = True Then
+                convertNonABA = 1
+            Else
+                convertNonABA = 0
+            End If
+
+            ax9obj.AccountNumber = T_AccountNumber.Text
+
+            ax9obj.SequenceNumber = T_Sequence.Text
+
+            ax9obj.DestinationFile = T_NewDestFileName.Text
+            ' Marks the credit conversion as the operation in progress; it is reset to 0 at the
+            ' end of this handler.
+            g_nActiveOperation = 2
+            ' this passing of the window handle can't be right
+            Dim pointOurEXE As IntPtr = Marshal.GetHINSTANCE(System.Reflection.Assembly.GetExecutingAssembly().GetModules()(0))
+            ax9obj.StartProgressDialog(Me.Handle, CInt(pointOurEXE), "Convert With Credit Progress")
+
+            Me.Cursor = Cursors.WaitCursor
+
+            Dim ConvertThread As New ConvertWithCreditRecord(ax9obj, Me.T_CreditFrontImage.Text, Me.T_CreditRearImage.Text)
+
+            ' This runs on the UI thread and blocks until done, which is why the wait cursor is
+            ' set first and the progress dialog is stopped only after it returns.
+            nResults = ConvertThread.ConvertWithCreditRecord(T_FileName.Text, CannedCharType, CannedOrder, _
+                                                        CannedTIFFOrder, convertImages, convertNonABA, _
+                                                        Me.T_SetInputData.Text, _
+                                                        strErrorReport, nErrorCount, strFirstNonAbaTiff)
+
+            Me.Cursor = Cursors.Default
+
+            ax9obj.StopProgressDialog()
+
+            ' A result of 0 is success; any other value is a code whose text comes from
+            ' GetMessage. The error report is shown in both cases when errors were counted.
+            If nResults = 0 Then
+                MessageBox.Show("Completed successfully.", "Convert With Credit")
+
+                If nErrorCount > 0 Then
+                    MessageBox.Show(strErrorReport, "Convert With Credit Report")
+                End If
+            Else
+                Dim strMsg As String = String.Format("Returned with error = {0} - ", nResults)
+                Dim strResultMsg As String = ""
+                ax9obj.GetMessage(nResults, strResultMsg)
+                MessageBox.Show(strMsg + strResultMsg, "Convert With Credit")
+                If nErrorCount > 0 Then
+                    MessageBox.Show(strErrorReport, "Convert With Credit Error Report")
+                End If
+            End If
+
+            g_nActiveOperationResult = 1
+
+        Else
+            MessageBox.Show("A file has not been selected", "Convert With Credit")
+        End If
+
+        g_nActiveOperation = 0
+        ' This runs after every click, including when no file was chosen, so each run starts from
+        ' an undefined status.
+        ax9obj.ProgressStatus = X9ProgressStatus.bXIP_STATUS_UNDEFINED
+    End Sub
+#End Region
+
+End Class
+
+
+Public Class vbax9globals
+    Public g_originalDir As String
+    Public g_ax9workingDir As String
+    Public g_strTextViewer As String
+    Public g_strXMLViewer As String
+    Public g_strX9Viewer As String
+
+    Public g_LogFile As String
+    Public g_LogEnable As Boolean
+    Public g_TraceEnable As Boolean
+    Public g_GUIMode As Integer
+    Public g_AlternateINI As String
+    Public g_defaultSettings As Integer
+
+
+    Public Sub logMessage(ByVal msg As String)
+        Dim strComplete As String = ""
+        Dim sinfo As FileStream
+        Dim filters As StreamWriter
+        Dim arr() As String
+
+        Dim t As Integer = Len(Me.g_LogFile)
+
+        ' A name of at least four characters holding ":\" is used as a full path. Setting j to t
+        ' ends the scan at the first colon.
+        If t > 3 Then
+
+            For j As Integer = 0 To t - 1
+                If Me.g_LogFile.Chars(j) = ":" Then
+                    If Me.g_LogFile.Chars(j + 1) = "\" Then
+                        strComplete = Me.g_LogFile
+                    Else
+                        Dim jj = j + 1
+                    End If
+                    j = t
+                End If
+            Next
+
+        End If
+
+        ' Other names are joined to g_originalDir, adding a backslash only if missing, e.g.
+        ' "C:\run" and "log.txt" give "C:\run\log.txt". If g_originalDir is empty, nothing is
+        ' logged.
+        If strComplete = "" And t > 0 Then
+            t = Len(Me.g_originalDir)
+            If t > 0 Then
+                If Me.g_originalDir.Chars(t - 1) = "\" Then
+                    strComplete = Me.g_originalDir + Me.g_LogFile
+                Else
+                    strComplete = Me.g_originalDir + "\" + Me.g_LogFile
+                End If
+            End If
+        End If
+
+        If Me.g_LogEnable And strComplete <> "" Then
+            Try
+                ' Append creates the file when absent and otherwise adds to its end.
+                sinfo = New FileStream(strComplete, FileMode.Append)
+                filters = New StreamWriter(sinfo)
+
+                ' Each LF-separated line is written indented by five spaces.
+                arr = msg.Split(ControlChars.Lf)
+                Dim i As Integer
+                For i = 0 To arr.GetLength(0) - 1
+                    filters.WriteLine("     " + arr.GetValue(i))
+                Next
+
+                filters.Close()
+                sinfo.Close()
+            Catch exy As FileNotFoundException
+                ' Failures are reported only when g_GUIMode is 1; otherwise they are dropped.
+                If g_GUIMode = 1 Then MessageBox.Show("Log File Creation Failure: " + strComplete, "X9 Tools Log Message Error")
+            Catch exx As IOException
+                If g_GUIMode = 1 Then MessageBox.Show("General I/O Exception with log file: " + strComplete, "X9 Tools Log Message Error")
+            End Try
+
+        End If
+
+    End Sub
+
+    Public Sub writeResultsMessage(ByVal resultsFilename As String, ByVal msg As String)
+        Dim strComplete As String = resultsFilename
+        Dim sinfo As FileStream
+        Dim filters As StreamWriter
+        Dim arr() As String
+
+        Try
+            ' Create replaces any existing results file.
+            sinfo = New FileStream(strComplete, FileMode.Create)
+            filters = New StreamWriter(sinfo)
+
+            arr = msg.Split(ControlChars.Lf)
+            Dim i As Integer
+            For i = 0 To arr.GetLength(0) - 1
+                filters.WriteLine(arr.GetValue(i))
+            Next
+
+            filters.Close()
+            sinfo.Close()
+        Catch exy As FileNotFoundException
+            Dim msgextra = "Results file creation failure: " + resultsFilename
+        Catch exx As IOException
+            Dim msgextra = "General I/O Exception with results file: " + resultsFilename
+        End Try
+
+    End Sub
+
+End Class
