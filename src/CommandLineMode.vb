@@ -1,5 +1,5 @@
 Imports System.Environment
-Imports AllMyPapers.X9Lib
+Imports MelsaRia.X9Lib
 
 
 ''' <summary>
@@ -10,7 +10,7 @@ Imports AllMyPapers.X9Lib
 ''' </summary>
 Class CommandLineMode
 
-    Private ax9obj As New AllMyPapers.X9Lib.X9Lib
+    Private ax9obj As New Global.MelsaRia.X9Lib.X9Lib
     Private VBG As vbax9globals
     Private FIO As VBAX9FileIO
 
@@ -49,7 +49,7 @@ Class CommandLineMode
     ''' The X9Lib object, globals and file IO passed in replace the instance from the field
     ''' initializer. Every setting applied later lands on the caller's objects.
     ''' </summary>
-    Public Sub New(ByRef ax9Object As AllMyPapers.X9Lib.X9Lib, ByRef ax9globals As vbax9globals, _
+    Public Sub New(ByRef ax9Object As Global.MelsaRia.X9Lib.X9Lib, ByRef ax9globals As vbax9globals, _
                     ByRef vbax9fileIO As VBAX9FileIO)
         ax9obj = ax9Object
         VBG = ax9globals
@@ -337,7 +337,7 @@ Class CommandLineMode
             ax9obj.Add28ForCredit = cl_T_IncludeRecord28
 
 
-            Dim x_resp As AllMyPapers.X9Lib.X9Result
+            Dim x_resp As Global.MelsaRia.X9Lib.X9Result
 
 
             ' The log line holds the date, the time and every argument as typed. It is written
@@ -631,7 +631,7 @@ Class CommandLineMode
 
                     Case "ConvertWithCreditRecord"
                         Dim xx As New ConvertWithCreditRecord(ax9obj, cl_T_CreditFrontImagePath, cl_T_CreditRearImagePath)
-                        x_resp = xx.ConvertFrom937Ex(s_source, CType(i_encoding, X9CharType), CType(i_ByteOrder, X9ByteOrder), CType(b_TiffByteOrder, X9ByteOrder), _
+                        x_resp = xx.ParseCreditRecordAndConvert(s_source, CType(i_encoding, X9CharType), CType(i_ByteOrder, X9ByteOrder), CType(b_TiffByteOrder, X9ByteOrder), _
                                       CBool(i_convertImages), CBool(i_convertNonABAtoCredit), cl_T_SetInputData, s_ver, version, s_resultMsg)
 
 

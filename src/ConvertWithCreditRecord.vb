@@ -20,7 +20,7 @@ Public Class ConvertWithCreditRecord
     ''' negated; a balance error is returned as is.
     ''' </summary>
     Public Function ParseCreditRecordAndConvert(ByVal fileName As String, encoding As X9CharType, byteOrder As X9ByteOrder, tifByteOrder As X9ByteOrder, convertImages As Boolean, nonABAtoCredit As Boolean, inputData As String, ByVal data As String, length As Int32, ByRef message As String) As X9Result
-        Dim returned As MelsaRia.X9Lib.X9Result
+        Dim returned As Global.MelsaRia.X9Lib.X9Result
         Dim fName As String = Path.GetFileName(fileName)
         ' The final balance reads this path, so it is set before any step runs.
         If String.IsNullOrWhiteSpace(_x9Lib.DestinationFile) Then

@@ -65,9 +65,9 @@ Partial Public Class Form1
 
         ' The viewer paths come from globals, not controls, so they round-trip unchanged unless
         ' something else updates the globals.
-        FIO.s_strTextViewer = g_strTextViewer
-        FIO.s_strX9Viewer = g_strX9Viewer
-        FIO.s_strXMLViewer = g_strXMLViewer
+        FIO.s_strTextViewer = VBG.g_strTextViewer
+        FIO.s_strX9Viewer = VBG.g_strX9Viewer
+        FIO.s_strXMLViewer = VBG.g_strXMLViewer
 
         FIO.s_EndorseBankName = Me.T_EndorseBankName.Text
         FIO.s_EndorseBankRouting = Me.T_EndorseBankRouting.Text
@@ -166,7 +166,7 @@ Partial Public Class Form1
         Else
             FIO.s_UpdateCreditImage = "No"
         End If
-        FIO.s_CreatorRouting = Me.T_CreditRouting.Text
+        FIO.s_CreditRouting = Me.T_CreditRouting.Text
         FIO.s_CreditAccountName = Me.T_CreditAccountName.Text
         FIO.s_CreditFrontImagePath = Me.T_CreditFrontImage.Text
         FIO.s_CreditRearImagePath = Me.T_CreditRearImage.Text
@@ -222,9 +222,9 @@ Partial Public Class Form1
         Me.T_MaxImageSize.Text = FIO.s_RepairMaxImageSize
         Me.T_RepairThresh.Text = FIO.s_RepairThreshold
         Me.T_BundleLimit.Text = FIO.s_BundleLimit
-        g_strX9Viewer = FIO.s_strX9Viewer
-        g_strXMLViewer = FIO.s_strXMLViewer
-        g_strTextViewer = FIO.s_strTextViewer
+        VBG.g_strX9Viewer = FIO.s_strX9Viewer
+        VBG.g_strXMLViewer = FIO.s_strXMLViewer
+        VBG.g_strTextViewer = FIO.s_strTextViewer
 
         Me.T_EndorseBankName.Text = FIO.s_EndorseBankName
         Me.T_EndorseBankRouting.Text = FIO.s_EndorseBankRouting
@@ -236,7 +236,7 @@ Partial Public Class Form1
         Me.T_EndorseWidth.Text = FIO.s_EndorseWidth
         Me.T_EndorseBottom.Text = FIO.s_EndorseBottom
         Me.T_EndorseRight.Text = FIO.s_EndorseRight
-        Me.T_CreditRouting.Text = FIO.s_CreatorRouting
+        Me.T_CreditRouting.Text = FIO.s_CreditRouting
         Me.T_CreditAccountName.Text = FIO.s_CreditAccountName
         Me.T_CreditFrontImage.Text = FIO.s_CreditFrontImagePath
         Me.T_CreditRearImage.Text = FIO.s_CreditRearImagePath

@@ -1,7 +1,7 @@
 #Region "IMPORTS"
 Imports System.IO
 Imports X9Tools.AllMyPapers.Licensing
-Imports AllMyPapers
+Imports MelsaRia
 #End Region
 
 Partial Public Class Form1
@@ -320,12 +320,12 @@ Partial Public Class Form1
     Private Sub MenuCancelCurrentOp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuCancelCurrentOp.Click
         Dim dlgResult As DialogResult = System.Windows.Forms.DialogResult.No
 
-        If g_nActiveOperation <> prActiveOperation.NO_OPERATION Then
-            If g_nActiveOperation = prActiveOperation.TEST_X937_OP Then
+        If g_nActiveOperation <> ACT_NONE Then
+            If g_nActiveOperation = ACT_TEST Then
                 dlgResult = MessageBox.Show("Do you want to cancel the test operation currently in progress?", "X9 Tools Cancel Operation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-            ElseIf g_nActiveOperation = prActiveOperation.CONVERT_X937_OP Then
+            ElseIf g_nActiveOperation = ACT_CONVERT Then
                 dlgResult = MessageBox.Show("Do you want to cancel the conversion operation currently in progress?", "X9 Tools Cancel Operation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-            ElseIf g_nActiveOperation = prActiveOperation.ACTIVE_OPERATION Then
+            ElseIf g_nActiveOperation = ACT_GENERAL Then
                 dlgResult = MessageBox.Show("Do you want to cancel the operation currently in progress?", "X9 Tools Cancel Operation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             End If
             If dlgResult = System.Windows.Forms.DialogResult.Yes Then
@@ -461,12 +461,12 @@ Partial Public Class Form1
     ''' Exiting is refused while any operation is active. The user has to cancel it first.
     ''' </summary>
     Private Sub MenuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuExit.Click
-        If g_nActiveOperation <> prActiveOperation.NO_OPERATION Then
-            If g_nActiveOperation = prActiveOperation.TEST_X937_OP Then
+        If g_nActiveOperation <> ACT_NONE Then
+            If g_nActiveOperation = ACT_TEST Then
                 MessageBox.Show("There is a Test Ready Exchange operation in progress. Use Cancel Current Operation under the File menu and then try again.", "X9 Tools Exit", MessageBoxButtons.OK, MessageBoxIcon.Question)
-            ElseIf g_nActiveOperation = prActiveOperation.CONVERT_X937_OP Then
+            ElseIf g_nActiveOperation = ACT_CONVERT Then
                 MessageBox.Show("There is a conversion operation in progress. Use Cancel Current Operation under the File menu and then try again.", "X9 Tools Exit", MessageBoxButtons.OK, MessageBoxIcon.Question)
-            ElseIf g_nActiveOperation = prActiveOperation.ACTIVE_OPERATION Then
+            ElseIf g_nActiveOperation = ACT_GENERAL Then
                 MessageBox.Show("There is an operation in progress. Use Cancel Current Operation under the File menu and then try again.", "X9 Tools Exit", MessageBoxButtons.OK, MessageBoxIcon.Question)
             End If
         Else
@@ -753,7 +753,7 @@ Partial Public Class Form1
     Private Sub LicenseAvailabilityToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles LicenseAvailabilityToolStripMenuItem.Click
 
         Try
-            Dim lic As Int32 = LicAvailability.Available
+            Dim lic As Int32 = AllMyPapers.Licensing.LicAvailability.Available
             Dim licDescription As String = ""
 
             ' licDescription is shown whatever result is returned. A failure in the call appears

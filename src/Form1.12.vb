@@ -1,5 +1,5 @@
 Imports System.IO
-Imports AllMyPapers.X9Lib
+Imports MelsaRia.X9Lib
 Imports System.Runtime.InteropServices
 
 Partial Public Class Form1
@@ -82,7 +82,7 @@ Partial Public Class Form1
 
             ' This runs on the UI thread and blocks until done, which is why the wait cursor is
             ' set first and the progress dialog is stopped only after it returns.
-            nResults = ConvertThread.ConvertWithCreditRecord(T_FileName.Text, CannedCharType, CannedOrder, _
+            nResults = ConvertThread.ParseCreditRecordAndConvert(T_FileName.Text, CannedCharType, CannedOrder, _
                                                         CannedTIFFOrder, convertImages, convertNonABA, _
                                                         Me.T_SetInputData.Text, _
                                                         strErrorReport, nErrorCount, strFirstNonAbaTiff)

@@ -1,4 +1,4 @@
-Imports Ax9LibNet.Ax9Lib
+Imports MelsaRia.X9Lib.X9Lib
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form

@@ -194,10 +194,10 @@ Partial Public Class Form1
         ' Don't try this after 11:59 p.m.
         If TimeOfDay < #11:59:29 PM# Then
             ' Set t to current time in seconds + nCount.
-            t = Timer + nCount
+            t = DateAndTime.Timer + nCount
             ' Wait until the current time is greater than t.
             Do
-            Loop Until Timer >= t
+            Loop Until DateAndTime.Timer >= t
         End If
     End Sub
 

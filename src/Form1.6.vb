@@ -341,7 +341,7 @@ Partial Public Class Form1
 				Exit Sub
 			End Try
 			Me.Cursor = Cursors.WaitCursor
-			nResult = ax9obj.AppendCsv(Me.T_FileName.Text, Me.T_AuxFileName.Text, nCashLetter, nBundle, nItem)
+			nResult = ax9obj.PrependCsv(Me.T_FileName.Text, Me.T_AuxFileName.Text, nCashLetter, nBundle, nItem)
 			Me.Cursor = Cursors.Default
 			If (nResult = 0) Then
 				MessageBox.Show("Completed successfully.", "Prepend CSV")

@@ -1,5 +1,5 @@
 Imports System.Runtime.InteropServices
-Imports AllMyPapers.X9Lib
+Imports MelsaRia.X9Lib
 Imports System.Environment
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form

@@ -505,9 +505,9 @@ Friend Class VBAX9FileIO
                 n = 1
                 Exit Do
             End Try
-            ' In Visual Basic, "" = Nothing is True, so a blank line ends reading just like the
-            ' end of the file. Keys after a blank line are not loaded.
-            If strValue = Nothing Then
+            ' ReadLine gives Nothing only at the end of the file. A blank line is read as a line
+            ' with no key, so the keys after it still load.
+            If strValue Is Nothing Then
                 strValue = ""
                 n = 1
                 Exit Do
