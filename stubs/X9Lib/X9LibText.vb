@@ -240,8 +240,10 @@ Partial Public Class X9Lib
         Dim items As List(Of X9Position) = AllItems(f)
         Dim line As Func(Of String, IEnumerable(Of X9Position), String) =
             Function(label, part) String.Format(Globalization.CultureInfo.InvariantCulture, "{0}: {1} items, total {2:0.00}", label, part.Count(), part.Sum(Function(p) AmountValue(p.Item)) / 100)
-        For c As Integer = 1 To f.CashLetters.Count
-            For b As Integer = 1 To f.CashLetters(c - 1).Bundles.Count
+        For Each cl As X9CashLetter In f.CashLetters
+            Dim c As Integer = f.CashLetters.IndexOf(cl) + 1
+            For Each bundle As X9Bundle In cl.Bundles
+                Dim b As Integer = cl.Bundles.IndexOf(bundle) + 1
                 lines.Add(line(String.Format("Cash letter {0} bundle {1}", c, b), items.Where(Function(p) p.ClNo = c AndAlso p.BNo = b)))
             Next
             lines.Add(line("Cash letter " & c, items.Where(Function(p) p.ClNo = c)))
