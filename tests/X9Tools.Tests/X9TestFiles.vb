@@ -82,6 +82,16 @@ Public Module X9TestFiles
         Return records
     End Function
 
+    ''' <summary>The on-us of each check item (25 or 31 record), in file order.</summary>
+    Public Function OnUsList(ByVal path As String) As String()
+        Return ReadRecords(path).Where(Function(r) r.StartsWith("25") OrElse r.StartsWith("31")).Select(Function(r) r.Substring(If(r.StartsWith("25"), 27, 11), 20).Trim()).ToArray()
+    End Function
+
+    ''' <summary>The first record of the type.</summary>
+    Public Function FirstRecord(ByVal path As String, ByVal recordType As String) As String
+        Return ReadRecords(path).Find(Function(r) r.StartsWith(recordType))
+    End Function
+
     ''' <summary>A fresh working folder for one test.</summary>
     Public Function NewFolder() As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "x9t-" & Guid.NewGuid().ToString("N"))
