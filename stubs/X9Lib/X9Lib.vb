@@ -254,10 +254,10 @@ Partial Public Class X9Lib
         Dim fileItems, fileAmount As Long
         For c As Integer = 0 To f.CashLetters.Count - 1
             Dim cl As X9CashLetter = f.CashLetters(c)
-            Dim clItems, clAmount, clImages As Long
+            Dim clItems As Long = 0, clAmount As Long = 0, clImages As Long = 0
             For b As Integer = 0 To cl.Bundles.Count - 1
                 Dim bundle As X9Bundle = cl.Bundles(b)
-                Dim items, total, micr, images As Long
+                Dim items As Long = 0, total As Long = 0, micr As Long = 0, images As Long = 0
                 For Each it As X9Item In bundle.Items
                     Dim credit As Boolean = Not IsCheck(it.Main.Type)
                     Dim value As Long = AmountValue(it)

@@ -7,7 +7,7 @@ Imports System.Text
 Public Module X9TestFiles
 
     Public Class Check
-        Public Routing, OnUs, Amount, AuxOnUs As String
+        Public Routing, OnUs, Amount, AuxOnUs, Bofd As String
         Public Front As Boolean = True
         Public Back As Boolean = True
         Public Sub New(ByVal routing As String, ByVal onUs As String, ByVal amount As Long, Optional ByVal auxOnUs As String = "")
@@ -29,29 +29,33 @@ Public Module X9TestFiles
         Return {"50" & Space(29) & side & Space(48), "52" & Space(99) & "0000" & "00000" & bytes.Length.ToString("0000000"), bytes}
     End Function
 
-    ''' <summary>One cash letter per entry of bundles, each bundle a list of checks; balanced unless told.</summary>
+    ''' <summary>Each cash letter holds the bundles, each bundle a list of checks; balanced unless told.</summary>
     Public Sub WriteX9(ByVal path As String, ByVal bundles As Check()(), Optional ByVal ebcdic As Boolean = False, Optional ByVal intel As Boolean = False,
-                       Optional ByVal amountOff As Long = 0, Optional ByVal bundleControl As Boolean = True)
+                       Optional ByVal amountOff As Long = 0, Optional ByVal bundleControl As Boolean = True, Optional ByVal cashLetters As Integer = 1)
         Dim records As New List(Of Object) From {"01" & "03" & "T" & "111000025" & "222000022" & Space(57)}
-        records.Add("10" & "01" & "111000025" & Space(67))
         Dim clItems, clTotal As Long
-        For b As Integer = 0 To bundles.Length - 1
-            records.Add("20" & "01" & Space(44) & (b + 1).ToString("0000") & Space(28))
-            Dim total As Long = 0
-            For Each c As Check In bundles(b)
-                records.Add("25" & Field(c.AuxOnUs, 15) & " " & c.Routing & Field(c.OnUs, 20) & c.Amount & Field("1", 15, True) & "G" & " " & "1" & Space(5))
-                If c.Front Then records.AddRange(Image("0", "front" & c.OnUs))
-                If c.Back Then records.AddRange(Image("1", "back" & c.OnUs))
-                total += CLng(c.Amount)
-            Next
-            Dim images As Integer = bundles(b).Sum(Function(c) If(c.Front, 1, 0) + If(c.Back, 1, 0))
-            If bundleControl Then records.Add("70" & Field(bundles(b).Length, 4, True) & Field(total + amountOff, 12, True) & Field(total, 12, True) & Field(images, 5, True) & Space(45))
-            clItems += bundles(b).Length : clTotal += total
-        Next
         Dim clImages As Integer = bundles.Sum(Function(bb) bb.Sum(Function(c) If(c.Front, 1, 0) + If(c.Back, 1, 0)))
-        records.Add("90" & Field(bundles.Length, 6, True) & Field(clItems, 8, True) & Field(clTotal, 14, True) & Field(clImages, 9, True) & Space(41))
+        For n As Integer = 1 To cashLetters
+            records.Add("10" & "01" & "111000025" & Space(67))
+            clItems = 0 : clTotal = 0
+            For b As Integer = 0 To bundles.Length - 1
+                records.Add("20" & "01" & Space(44) & (b + 1).ToString("0000") & Space(28))
+                Dim total As Long = 0
+                For Each c As Check In bundles(b)
+                    records.Add("25" & Field(c.AuxOnUs, 15) & " " & c.Routing & Field(c.OnUs, 20) & c.Amount & Field("1", 15, True) & "G" & " " & "1" & Space(5))
+                    If c.Bofd IsNot Nothing Then records.Add("26" & "1" & c.Bofd & Space(68))
+                    If c.Front Then records.AddRange(Image("0", "front" & c.OnUs))
+                    If c.Back Then records.AddRange(Image("1", "back" & c.OnUs))
+                    total += CLng(c.Amount)
+                Next
+                Dim images As Integer = bundles(b).Sum(Function(c) If(c.Front, 1, 0) + If(c.Back, 1, 0))
+                If bundleControl Then records.Add("70" & Field(bundles(b).Length, 4, True) & Field(total + amountOff, 12, True) & Field(total, 12, True) & Field(images, 5, True) & Space(45))
+                clItems += bundles(b).Length : clTotal += total
+            Next
+            records.Add("90" & Field(bundles.Length, 6, True) & Field(clItems, 8, True) & Field(clTotal, 14, True) & Field(clImages, 9, True) & Space(41))
+        Next
         Dim count As Integer = records.Where(Function(r) TypeOf r Is String).Count() + 1
-        records.Add("99" & Field(1, 6, True) & Field(count, 8, True) & Field(clItems, 8, True) & Field(clTotal, 16, True) & Space(40))
+        records.Add("99" & Field(cashLetters, 6, True) & Field(count, 8, True) & Field(clItems * cashLetters, 8, True) & Field(clTotal * cashLetters, 16, True) & Space(40))
         Dim enc As Encoding = Encoding.GetEncoding(If(ebcdic, 37, 28591))
         Using fs As New FileStream(path, FileMode.Create)
             For n As Integer = 0 To records.Count - 1
