@@ -70,7 +70,7 @@ Public Module X9TestFiles
         End Using
     End Sub
 
-    ''' <summary>The text of each record (a 52's image bytes left out), whatever the encoding and order.</summary>
+    ''' <summary>The text of each record (a 52's image bytes as base64 after a bar), whatever the encoding and order.</summary>
     Public Function ReadRecords(ByVal path As String) As List(Of String)
         Dim data As Byte() = File.ReadAllBytes(path)
         Dim bigEndian As Boolean = data(0) = 0
@@ -80,7 +80,7 @@ Public Module X9TestFiles
         Do While pos < data.Length
             Dim n As Integer = If(bigEndian, (data(pos) << 24) Or (data(pos + 1) << 16) Or (data(pos + 2) << 8) Or data(pos + 3), BitConverter.ToInt32(data, pos))
             Dim text As String = enc.GetString(data, pos + 4, n)
-            records.Add(If(text.StartsWith("52"), text.Substring(0, 117), text))
+            records.Add(If(text.StartsWith("52"), text.Substring(0, 117) & "|" & Convert.ToBase64String(data, pos + 121, n - 117), text))
             pos += 4 + n
         Loop
         Return records
