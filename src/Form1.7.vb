@@ -400,7 +400,7 @@ Partial Public Class Form1
             Me.Cursor = Cursors.WaitCursor
             ' Here the sequence comes last, after the item address, unlike in WriteReturn.
             i32Result = ax9obj.WriteReturnItem(T_FileName.Text, _
-                                              T_CreatorRouting.Text, _
+                                              T_AuxFileName.Text, _
                                               T_CreatorDate.Text, _
                                               T_ReturnCodeData.Text, _
                                               i32CashLetter, _
