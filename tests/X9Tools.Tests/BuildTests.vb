@@ -88,31 +88,23 @@ Public Class BuildTests
 
     <Fact>
     Public Sub AMissingIniEndsWith5003()
-        Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "X9Tools.exe")
-        Dim start As New ProcessStartInfo("mono", String.Format("""{0}"" GetVersion -i ""{1}"" -w ""{2}""", exe, Path.Combine(folder, "none.ini"), folder)) With {.UseShellExecute = False}
-        start.EnvironmentVariables("MONO_IOMAP") = "all"
-        Using p As Process = Process.Start(start)
-            p.WaitForExit(120000)
-            Assert.Equal(5003 Mod 256, p.ExitCode)
-        End Using
+        Assert.Equal(5003 Mod 256, RunCommand(folder, "GetVersion", iniFile:=Path.Combine(folder, "none.ini")))
         Assert.False(File.Exists(Path.Combine(folder, "X9TResults.txt")))
     End Sub
 
     <Fact>
-    Public Sub SettingsSurviveABlankLineAndAnUnknownKey()
+    Public Sub ATypedCommandReadsSavedSettingsPastABlankLineAndAnUnknownKey()
         Dim globals As New vbax9globals With {.g_originalDir = folder, .g_AlternateINI = "", .g_LogFile = "log.txt"}
-        Dim saved As New VBAX9FileIO(globals)
-        saved.F_LoadSettings()
-        saved.s_CreditRouting = "011000015"
-        saved.s_Item = "7"
-        Dim ini As String = Path.Combine(folder, "s.ini")
-        Assert.True(saved.F_SaveSettingsFile(ini))
+        Dim settings As New VBAX9FileIO(globals)
+        settings.F_LoadSettings()
+        settings.s_WorkingDirectory = folder
+        settings.s_Item = "2" : settings.s_Record = "25" : settings.s_Field = "7"
+        Dim ini As String = Path.Combine(folder, "saved.ini")
+        Assert.True(settings.F_SaveSettingsFile(ini))
         File.WriteAllText(ini, "Unknown=1" & vbLf & vbLf & File.ReadAllText(ini))
-        Dim loaded As New VBAX9FileIO(globals)
-        loaded.F_LoadSettings()
-        Assert.True(loaded.F_LoadSettingsFile(ini))
-        Assert.Equal("011000015", loaded.s_CreditRouting)
-        Assert.Equal("7", loaded.s_Item)
+        Dim results As String = ""
+        Assert.Equal(0, RunCommand(folder, "GetField " & Source(), , results, ini))
+        Assert.Contains("Field Data = 0000002000", results)
     End Sub
 
     <Fact>

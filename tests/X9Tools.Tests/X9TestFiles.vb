@@ -103,11 +103,15 @@ Public Module X9TestFiles
         Return folder
     End Function
 
-    ''' <summary>Writes the ini (LogEnable=No plus the given key=value lines) and runs
-    ''' "X9Tools.exe function [files] -i ini -w folder [more]"; gives the exit code and X9TResults.txt.</summary>
-    Public Function RunCommand(ByVal folder As String, ByVal args As String, Optional ByVal ini As String = "", Optional ByRef results As String = "") As Integer
-        Dim iniFile As String = Path.Combine(folder, "test.ini")
-        File.WriteAllText(iniFile, "LogEnable=No" & vbLf & "WorkingDirectory=" & folder & vbLf & ini.Replace("|", vbLf) & vbLf)
+    ''' <summary>Writes the ini (LogEnable=No plus the given key=value lines, unless an ini file is
+    ''' named) and runs "X9Tools.exe function [files] -i ini -w folder [more]"; gives the exit code
+    ''' and X9TResults.txt.</summary>
+    Public Function RunCommand(ByVal folder As String, ByVal args As String, Optional ByVal ini As String = "", Optional ByRef results As String = "",
+                               Optional ByVal iniFile As String = Nothing) As Integer
+        If iniFile Is Nothing Then
+            iniFile = Path.Combine(folder, "test.ini")
+            File.WriteAllText(iniFile, "LogEnable=No" & vbLf & "WorkingDirectory=" & folder & vbLf & ini.Replace("|", vbLf) & vbLf)
+        End If
         Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "X9Tools.exe")
         Dim start As New ProcessStartInfo("mono", String.Format("""{0}"" {1} -i ""{2}"" -w ""{3}""", exe, args, iniFile, folder)) With {.UseShellExecute = False}
         start.EnvironmentVariables("MONO_IOMAP") = "all"
