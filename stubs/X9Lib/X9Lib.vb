@@ -121,7 +121,6 @@ Partial Public Class X9Lib
     Private m_Detail As String = ""
     Private m_Output As String = ""
     Private m_Trace As New List(Of String)
-    Private m_ProgressTitle As String = ""
 
 #Region "Shared steps of every operation"
     ''' <summary>Records the outcome in LastMessage and the log, and returns the result.</summary>
@@ -316,14 +315,12 @@ Partial Public Class X9Lib
         Return X9Result.Success
     End Function
 
-    ''' <summary>The stand-in has no window: these only mark an operation's start and end.</summary>
+    ''' <summary>The stand-in has no progress window: these only mark an operation's start and end in the caller.</summary>
     Public Function StartProgressDialog(ByVal owner As IntPtr, ByVal instance As Integer, ByVal title As String) As X9Result
-        m_ProgressTitle = title
         Return X9Result.Success
     End Function
 
     Public Function StopProgressDialog() As X9Result
-        m_ProgressTitle = ""
         Return X9Result.Success
     End Function
 
@@ -350,14 +347,14 @@ Partial Public Class X9Lib
     Public Function GetLicense(ByRef name As String, ByRef number As Integer, ByRef year As Integer, ByRef month As Integer, ByRef day As Integer) As X9Result
         name = "Free Version"
         number = 0 : year = 0 : month = 0 : day = 0
-        m_LastMessage = "No license is installed."
+        m_LastMessage = "The stand-in library never holds a licence."
         Return X9Result.NotLicensed
     End Function
 
     Public Function GetLicenseEx(ByRef name As String, ByRef licensed As Integer, ByRef ampLib As Integer, ByRef expiration As UInteger, ByRef expirationMode As Integer, ByRef options As Integer) As X9Result
         name = "Free Version"
         licensed = 0 : ampLib = 0 : expiration = 0 : expirationMode = 0 : options = 0
-        m_LastMessage = "No license is installed."
+        m_LastMessage = "The stand-in library never holds a licence."
         Return X9Result.NotLicensed
     End Function
 
