@@ -19,13 +19,9 @@ Public Class ConvertWithCreditRecord
     ''' The message collects each step's outcome. Positive errors from a conversion are returned
     ''' negated; a balance error is returned as is.
     ''' </summary>
-    Public Function ParseCreditRecordAndConvert(ByVal fileName As String, encoding As X9CharType, byteOrder As X9ByteOrder, tifByteOrder As X9ByteOrder, convertImages As Boolean, nonABAtoCredit As Boolean, inputData As String, ByVal data As String, length As Int32, ByRef message As String) As X9Result
+    Public Function ParseCreditRecordAndConvert(ByVal fileName As String, encoding As X9CharType, byteOrder As X9ByteOrder, tifByteOrder As X9ByteOrder, convertImages As Boolean, nonABAtoCredit As Boolean, inputData As String, ByRef data As String, ByRef length As Int32, ByRef message As String) As X9Result
         Dim returned As Global.MelsaRia.X9Lib.X9Result
         Dim fName As String = Path.GetFileName(fileName)
-        ' The final balance reads this path, so it is set before any step runs.
-        If String.IsNullOrWhiteSpace(_x9Lib.DestinationFile) Then
-            _x9Lib.DestinationFile = Path.Combine(_x9Lib.WorkingDirectory, fName)
-        End If
         Dim folder As String = _x9Lib.WorkingDirectory
         Dim delCreditFolder As String = Path.Combine(folder, "WorkDelCredit")
         ' Each step writes into the next step's folder. CreateDirectory does nothing when the
@@ -43,7 +39,13 @@ Public Class ConvertWithCreditRecord
             Return X9Result.InvalidParameters
         End If
 
+        ' The shared instance gets its own folder and destination back when this returns.
+        Dim callerDestination As String = _x9Lib.DestinationFile
         Try
+        ' The final balance reads this path, so it is set before any step runs.
+        If String.IsNullOrWhiteSpace(_x9Lib.DestinationFile) Then
+            _x9Lib.DestinationFile = Path.Combine(_x9Lib.WorkingDirectory, fName)
+        End If
 
         Dim deleteLib = New X9Lib()
         deleteLib.WorkingDirectory = delCreditFolder
@@ -86,7 +88,6 @@ Public Class ConvertWithCreditRecord
         inputData = String.Empty
         ' Blank or "0" skips conversion and balance, leaving the output in the convert folder.
         If Not _x9Lib.VersionDestRecord61 = "0" And Not String.IsNullOrWhiteSpace(_x9Lib.VersionDestRecord61) Then
-            ' This change stays on the shared instance after the call returns.
             _x9Lib.WorkingDirectory = convertFolder
             returned = _x9Lib.ConvertFrom937Ex(fileToConvert, encoding, byteOrder, tifByteOrder, convertImages, nonABAtoCredit, inputData, data, length)
             If returned > 0 Then
@@ -110,6 +111,9 @@ Public Class ConvertWithCreditRecord
             ' Any exception returns 1.
             returned = 1
             message = String.Format("An exception occurred attempting to convert file with credit record {0}. Error: {1}", fileName, ex.Message)
+        Finally
+            _x9Lib.WorkingDirectory = folder
+            _x9Lib.DestinationFile = callerDestination
         End Try
         Return returned
     End Function

@@ -414,6 +414,15 @@ Partial Public Class Form1
 
         ax9obj.EnableLogging = VBG.g_LogEnable
         ax9obj.EnableVerboseLogging = VBG.g_TraceEnable
+        F_CreditSettingsToLib()
+
+        Return True
+    End Function    ' load user settings from the last run
+
+    ''' <summary>
+    ''' Hands the credit boxes to ax9obj: at load, and before each conversion that adds a credit.
+    ''' </summary>
+    Private Sub F_CreditSettingsToLib()
         ax9obj.Add26ForCredit = B_Include26.Checked
         ax9obj.Add28ForCredit = B_Include28.Checked
         ax9obj.DepositorName = T_CreditAccountName.Text
@@ -421,23 +430,26 @@ Partial Public Class Form1
         ax9obj.IncludeMicrOnCreditImage = B_IncludeMicrOnCredit.Checked
         ax9obj.UpdateCreditImage = B_UpdateCreditImage.Checked
 
-        ' A checked box sets the scheme to TotalBundle. An unchecked box leaves the scheme at
-        ' whatever ax9obj already holds, since nothing here sets it back.
+        ' A checked box sets the scheme to TotalBundle, an unchecked one back to None.
         If B_IncludeCreditAmount.Checked = True Then
             ax9obj.CreditAmountTotalScheme = X9TotalingScheme.TotalBundle
+        Else
+            ax9obj.CreditAmountTotalScheme = X9TotalingScheme.None
         End If
 
         If B_IncludeCreditItem.Checked = True Then
             ax9obj.CreditItemTotalScheme = X9TotalingScheme.TotalBundle
+        Else
+            ax9obj.CreditItemTotalScheme = X9TotalingScheme.None
         End If
 
         If B_IncludeCreditImage.Checked = True Then
             ax9obj.CreditImageTotalScheme = X9TotalingScheme.TotalBundle
+        Else
+            ax9obj.CreditImageTotalScheme = X9TotalingScheme.None
         End If
 
-
-        Return True
-    End Function    ' load user settings from the last run
+    End Sub
 
 
     ''' <summary>

@@ -67,6 +67,7 @@ Partial Public Class Form1
             ax9obj.AccountNumber = T_AccountNumber.Text
 
             ax9obj.SequenceNumber = T_Sequence.Text
+            F_CreditSettingsToLib()
 
             ax9obj.DestinationFile = T_NewDestFileName.Text
             ' Marks the credit conversion as the operation in progress; it is reset to 0 at the

@@ -704,6 +704,7 @@ Partial Public Class Form1
 			' takes no arguments for them.
 			ax9obj.AccountNumber = T_AccountNumber.Text
 			ax9obj.SequenceNumber = Me.T_Sequence.Text
+			F_CreditSettingsToLib()
 
 			Dim hAppInstancePointer As IntPtr
 

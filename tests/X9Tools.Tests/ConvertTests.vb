@@ -49,7 +49,7 @@ Public Class ConvertTests
         Dim settings As String = "DestRec61Version=1|CreditRouting=011000015|CreditAccountName=ACME|IncludeRecord26=Yes|IncludeCreditItemInTotal=Yes|SetInputData=28|CreditRearImagePath=|CreditFrontImagePath=" & front
         Dim results As String = ""
         Assert.Equal(0, RunCommand(folder, "ConvertWithCreditRecord " & source, settings))
-        results = File.ReadAllText(Path.Combine(folder, "WorkConvert", "X9TResults.txt"))
+        results = File.ReadAllText(Path.Combine(folder, "X9TResults.txt"))
         Assert.Contains("balanced successfully", results)
         Dim final As String = Path.Combine(folder, "in.x9")
         Assert.Equal("01 10 20 61 26 50 52 25", String.Join(" ", ReadRecords(final).Take(8).Select(Function(r) r.Substring(0, 2))))
