@@ -222,7 +222,8 @@ Partial Public Class X9Lib
         Dim f As X9File = Nothing
         Dim r As X9Result = Load(file, f)
         If r = X9Result.Success Then
-            Dim entries As List(Of NsfEntry) = ParseNsf(NsfLines(f, Nothing), "")
+            Dim entries As List(Of NsfEntry) = Nothing
+            ParseNsf(NsfLines(f, Nothing), "", entries)
             Dim items As List(Of X9Position) = AllItems(f)
             For n As Integer = 0 To items.Count - 1
                 Dim it As X9Item = items(n).Item

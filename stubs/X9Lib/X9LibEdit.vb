@@ -162,7 +162,7 @@ Partial Public Class X9Lib
         Dim r As X9Result = LoadAt(file, cl, b, i, f, p)
         If r <> X9Result.Success Then Return r
         r = reader(aux, other)
-        If r = X9Result.FileNotFound Then Return Fail(r, "The auxiliary file " & aux & " was not found.")
+        If r = X9Result.FileNotFound AndAlso Not IO.File.Exists(aux) Then Return Fail(r, "The auxiliary file " & aux & " was not found.")
         If r <> X9Result.Success Then Return r
         Dim items As List(Of X9Item) = other.CashLetters.SelectMany(Function(c) c.Bundles).SelectMany(Function(x) x.Items).ToList()
         p.Bundle.Items.InsertRange(p.Bundle.Items.IndexOf(p.Item) + If(after, 1, 0), items)

@@ -3,6 +3,10 @@
 Partial Public Class X9Lib
 
 #Region "Sort"
+    ''' <summary>MICR keys compare right-aligned, so digit keys of different lengths sort as numbers.</summary>
+    Private Shared ReadOnly MicrOrder As IComparer(Of String) = Comparer(Of String).Create(
+        Function(x, y) String.CompareOrdinal(x.PadLeft(y.Length, "0"c), y.PadLeft(x.Length, "0"c)))
+
     ''' <summary>A stable sort of each bundle's items on the keys; a direction of -1 is low-high,
     ''' 1 high-low and 0 leaves the key out.</summary>
     Private Sub SortItems(ByVal f As X9File, ByVal keys As Func(Of X9Item, String)(), ByVal directions As Integer())
@@ -10,8 +14,8 @@ Partial Public Class X9Lib
             Dim sorted As IOrderedEnumerable(Of X9Item) = b.Items.OrderBy(Function(it) 0)
             For k As Integer = 0 To keys.Length - 1
                 Dim key As Func(Of X9Item, String) = keys(k)
-                If directions(k) < 0 Then sorted = sorted.ThenBy(key, StringComparer.Ordinal)
-                If directions(k) > 0 Then sorted = sorted.ThenByDescending(key, StringComparer.Ordinal)
+                If directions(k) < 0 Then sorted = sorted.ThenBy(key, MicrOrder)
+                If directions(k) > 0 Then sorted = sorted.ThenByDescending(key, MicrOrder)
             Next
             b.Items = sorted.ToList()
         Next

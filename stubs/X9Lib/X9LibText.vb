@@ -31,10 +31,18 @@ Partial Public Class X9Lib
         Return Path.GetFileName(sitBase) & "_" & count & ".tif"
     End Function
 
-    Private Shared Function ImageFromColumn(ByVal column As String, ByVal folder As String) As Byte()
-        If column = "" Then Return Nothing
-        If File.Exists(Path.Combine(folder, column)) Then Return File.ReadAllBytes(Path.Combine(folder, column))
-        Return Convert.FromBase64String(column)
+    ''' <summary>The image a column holds: its Sit file beside the text, else Blob base64; a Sit file
+    ''' that is not there gives FileNotFound.</summary>
+    Private Function ImageFromColumn(ByVal column As String, ByVal folder As String, ByRef image As Byte()) As X9Result
+        image = Nothing
+        If column = "" Then Return X9Result.Success
+        Dim sitFile As String = Path.Combine(folder, column)
+        Try
+            image = If(File.Exists(sitFile), File.ReadAllBytes(sitFile), Convert.FromBase64String(column))
+            Return X9Result.Success
+        Catch ex As FormatException
+            Return Fail(X9Result.FileNotFound, "The image file " & sitFile & " was not found.")
+        End Try
     End Function
 #End Region
 
@@ -62,7 +70,7 @@ Partial Public Class X9Lib
         Return lines
     End Function
 
-    Private Shared Function ReadCsv(ByVal path As String, ByRef f As X9File) As X9Result
+    Private Function ReadCsv(ByVal path As String, ByRef f As X9File) As X9Result
         Dim lines As List(Of String) = Nothing
         Dim r As X9Result = ReadLines(path, lines)
         If r <> X9Result.Success Then Return r
@@ -81,7 +89,10 @@ Partial Public Class X9Lib
             Next
             If rec.Type = "52" Then
                 If cols.Count < 16 Then Return X9Result.NotX9File
-                rec = Join52(rec.Text.Substring(0, FIXED52), cols(13), cols(14), If(ImageFromColumn(cols(15), folder), New Byte() {}))
+                Dim image As Byte() = Nothing
+                r = ImageFromColumn(cols(15), folder, image)
+                If r <> X9Result.Success Then Return r
+                rec = Join52(rec.Text.Substring(0, FIXED52), cols(13), cols(14), If(image, New Byte() {}))
             End If
             records.Add(rec)
         Next
@@ -138,15 +149,19 @@ Partial Public Class X9Lib
                                                           ImageColumn(ImageOf(p.Item, "1"), sitBase, count))).ToList()
     End Function
 
-    Private Shared Function ParseNsf(ByVal lines As IEnumerable(Of String), ByVal folder As String) As List(Of NsfEntry)
-        Dim entries As New List(Of NsfEntry)
+    ''' <summary>The entries of NSF lines; InvalidParameters for a short line or none.</summary>
+    Private Function ParseNsf(ByVal lines As IEnumerable(Of String), ByVal folder As String, ByRef entries As List(Of NsfEntry)) As X9Result
+        entries = New List(Of NsfEntry)
         For Each line As String In lines
             Dim c As String() = line.Split("|"c)
-            If c.Length < 9 Then Return Nothing
-            entries.Add(New NsfEntry With {.ClNo = c(0), .BNo = c(1), .Routing = c(3), .OnUs = c(4), .Amount = c(5), .Sequence = c(6),
-                                           .Front = ImageFromColumn(c(7), folder), .Back = ImageFromColumn(c(8), folder)})
+            If c.Length < 9 Then Return X9Result.InvalidParameters
+            Dim entry As New NsfEntry With {.ClNo = c(0), .BNo = c(1), .Routing = c(3), .OnUs = c(4), .Amount = c(5), .Sequence = c(6)}
+            Dim r As X9Result = ImageFromColumn(c(7), folder, entry.Front)
+            If r = X9Result.Success Then r = ImageFromColumn(c(8), folder, entry.Back)
+            If r <> X9Result.Success Then Return r
+            entries.Add(entry)
         Next
-        Return entries
+        Return If(entries.Count = 0, X9Result.InvalidParameters, X9Result.Success)
     End Function
 
     Public Function ConvertToNsfSit(ByVal file As String) As X9Result
@@ -162,10 +177,8 @@ Partial Public Class X9Lib
         Dim lines As List(Of String) = Nothing
         Dim r As X9Result = ReadLines(file, lines)
         Dim entries As List(Of NsfEntry) = Nothing
-        If r = X9Result.Success Then
-            entries = ParseNsf(lines, Path.GetDirectoryName(Path.GetFullPath(file)))
-            If entries Is Nothing OrElse entries.Count = 0 Then r = Fail(X9Result.InvalidParameters, file & " holds no NSF lines.")
-        End If
+        If r = X9Result.Success Then r = ParseNsf(lines, Path.GetDirectoryName(Path.GetFullPath(file)), entries)
+        If r = X9Result.InvalidParameters Then r = Fail(r, file & " holds no NSF lines.")
         If r = X9Result.Success Then r = Save(BuildFile(entries, destinationRouting, creatorRouting, sequence, federal, ""), file, ".937", encoding, byteOrder)
         Return Done(r, file, "X9.37 file written from NSF.")
     End Function

@@ -26,6 +26,13 @@ Public Class SortMergeTests
     End Sub
 
     <Fact>
+    Public Sub SortOrdersAccountsOfDifferentLengthsAsNumbers()
+        WriteX9(source, {New Check() {C("1000/1", 100), C("99/1", 100), C("100/1", 100)}})
+        Assert.Equal(0, RunCommand(folder, String.Format("Sort {0} {1}", source, output)))
+        Assert.Equal({"99/1", "100/1", "1000/1"}, OnUsList(output))
+    End Sub
+
+    <Fact>
     Public Sub SortBofDOrdersByTheBofdRouting()
         Dim late As Check = C("1/1", 100) : late.Bofd = "222000022"
         Dim early As Check = C("2/2", 100) : early.Bofd = "011000015"

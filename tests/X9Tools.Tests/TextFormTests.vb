@@ -21,6 +21,18 @@ Public Class TextFormTests
         Assert.Equal(File.ReadAllBytes(source), File.ReadAllBytes(output))
     End Sub
 
+    <Theory>
+    <InlineData("ConvertToCSVSit", "ConvertFromCSV", "in.csv")>
+    <InlineData("ConvertToNSFSit", "ConvertFromNSF", "in.nsf")>
+    Public Sub SitFormAwayFromItsImagesNamesTheMissingFile(ByVal toSit As String, ByVal fromSit As String, ByVal name As String)
+        Dim lone As String = Path.Combine(NewFolder(), name)
+        Assert.Equal(0, RunCommand(folder, String.Format("{0} {1} {2}", toSit, source, Path.Combine(folder, name))))
+        File.Move(Path.Combine(folder, name), lone)
+        Dim results As String = ""
+        Assert.Equal(1, RunCommand(folder, String.Format("{0} {1} {2}", fromSit, lone, output), , results))
+        Assert.Contains("in_1.tif was not found", results)
+    End Sub
+
     <Fact>
     Public Sub CsvQuotesACommaAndAQuote()
         Dim edited As String = Path.Combine(folder, "edited.x9")
