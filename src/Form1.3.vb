@@ -204,6 +204,16 @@ Partial Public Class Form1
 #End Region
 
 #Region " Close Main Form "
+    ''' <summary>
+    ''' Dispose cannot refuse a close, so the close box is refused here while an operation is
+    ''' active, with File > Exit's message.
+    ''' </summary>
+    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        If (g_nActiveOperation <> 0) Then
+            e.Cancel = True
+            MenuExit_Click(sender, e)
+        End If
+    End Sub
     ''
     ''   X9Tools Close button or forced system close now shuts down the program
     ''
