@@ -187,9 +187,8 @@ Friend Class VBAX9FileIO
     End Sub
 
     ''' <summary>
-    ''' Rewrites the whole file each time. Returns False on FileNotFoundException or IOException.
-    ''' Other exceptions, such as UnauthorizedAccessException, are not caught here and reach the
-    ''' caller.
+    ''' Rewrites the whole file each time. Returns False on FileNotFoundException, IOException or
+    ''' UnauthorizedAccessException. Other exceptions are not caught here and reach the caller.
     ''' </summary>
     Public Function F_SaveSettingsFile(ByVal strSaveFilename As String) As Boolean
         Dim strFullName As String
@@ -295,6 +294,9 @@ Friend Class VBAX9FileIO
             F_SaveSettingsFile = False
             Exit Function
         Catch ex As IOException
+            F_SaveSettingsFile = False
+            Exit Function
+        Catch ex As UnauthorizedAccessException
             F_SaveSettingsFile = False
             Exit Function
         End Try
@@ -405,6 +407,7 @@ Friend Class VBAX9FileIO
             Catch ex As Exception
 
             End Try
+            reg.Close()
             ' The command is split on double quotes, so "C:\Tools\viewer.exe" "%1" gives strArg(1)
             ' = C:\Tools\viewer.exe. A missing or unquoted command gives fewer than two parts and
             ' leaves the default path.
@@ -493,6 +496,9 @@ Friend Class VBAX9FileIO
             F_LoadSettingsFile = False
             Exit Function
         Catch ex As IOException
+            F_LoadSettingsFile = False
+            Exit Function
+        Catch ex As UnauthorizedAccessException
             F_LoadSettingsFile = False
             Exit Function
         End Try
