@@ -139,7 +139,7 @@ Class CommandLineMode
                     ' its key and value are read again as positionals when no other switch came
                     ' earlier. Putting -s after the function, source and destination keeps them
                     ' out of those slots.
-                    If arg_argument(1) = "s" Then
+                    If arg_argument(1) = "s" And x_count + 2 <= x_argcount Then
                         Dim x_data As String = argss.GetValue(x_count + 1)
                         s_setDataRecordCode = argss.GetValue(x_count + 2)
 
@@ -230,27 +230,27 @@ Class CommandLineMode
             ' integer is cast to X9Record68Format as it stands.
             Try
                 ax9obj.VersionSourceRecord61 = Integer.Parse(cl_T_SourceRec61Version)
-            Catch ex As FormatException
+            Catch ex As Exception
                 ax9obj.VersionSourceRecord61 = 0
             End Try
 
             Try
                 ax9obj.VersionDestRecord61 = Integer.Parse(cl_T_DestRec61Version)
-            Catch ex As FormatException
+            Catch ex As Exception
                 ax9obj.VersionDestRecord61 = 0
             End Try
 
             Try
                 ax9obj.VersionSourceRecord68 = CType(Integer.Parse _
                     (cl_T_SourceRec68Version), X9Record68Format)
-            Catch ex As FormatException
+            Catch ex As Exception
                 ax9obj.VersionSourceRecord68 = CType(0, X9Record68Format)
             End Try
 
             Try
                 ax9obj.VersionDestRecord68 = CType(Integer.Parse _
                     (cl_T_DestRec68Version), X9Record68Format)
-            Catch ex As FormatException
+            Catch ex As Exception
                 ax9obj.VersionDestRecord68 = CType(0, X9Record68Format)
             End Try
 
@@ -260,19 +260,19 @@ Class CommandLineMode
             ' effect.
             Try
                 ax9obj.MaxBundleItems = Convert.ToInt32(cl_T_BundleLimit)
-            Catch ex As FormatException
+            Catch ex As Exception
                 ax9obj.MaxBundleItems = 300
             End Try
 
             Try
                 ax9obj.RepairThreshold = Convert.ToInt32(cl_T_RepairThreshold)
-            Catch ex As FormatException
+            Catch ex As Exception
                 ax9obj.RepairThreshold = 6
             End Try
 
             Try
                 ax9obj.MaxImageSize = Convert.ToInt32(cl_T_RepairMaxImageSize)
-            Catch ex As FormatException
+            Catch ex As Exception
                 ax9obj.MaxImageSize = 140000
             End Try
 
@@ -482,7 +482,7 @@ Class CommandLineMode
             Dim i_encoding As Integer
             Dim i_ByteOrder As Integer
             Dim i_TiffByteOrder As Integer
-            Dim b_TiffByteOrder As Boolean
+            Dim b_TiffByteOrder As X9ByteOrder
             Dim i_federalFormat As Integer
             Dim i_convertImages As Integer
             Dim i_convertNonABAtoCredit As Integer
@@ -507,9 +507,9 @@ Class CommandLineMode
             End If
 
             If cl_C_TIFFByteOrder = "Intel" Then
-                b_TiffByteOrder = True
+                b_TiffByteOrder = X9ByteOrder.Intel
             Else
-                b_TiffByteOrder = False
+                b_TiffByteOrder = X9ByteOrder.Motorola
             End If
 
             ' Only the exact text "False" turns federal format off. Empty, missing or any other

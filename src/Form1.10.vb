@@ -357,45 +357,45 @@ Partial Public Class Form1
             B_ConvertNonABAtoCredit.Checked = False
         End If
 
-        ' The version boxes were just filled from FIO, so these read the restored values. An empty
-        ' or non-numeric box gives 0.
+        ' The version boxes were just filled from FIO, so these read the restored values. An empty,
+        ' non-numeric or out-of-range box gives 0.
         Try
             ax9obj.VersionSourceRecord61 = Integer.Parse(Me.T_SourceRec61Version.Text)
-        Catch ex As System.FormatException
+        Catch ex As System.Exception
             ax9obj.VersionSourceRecord61 = 0
         End Try
         Try
             ax9obj.VersionDestRecord61 = Int32.Parse(Me.T_DestRec61Version.Text)
-        Catch ex As System.FormatException
+        Catch ex As System.Exception
             ax9obj.VersionDestRecord61 = 0
         End Try
         Try
             ax9obj.VersionSourceRecord68 = Int32.Parse(Me.T_SourceRec68Version.Text)
-        Catch ex As System.FormatException
+        Catch ex As System.Exception
             ax9obj.VersionSourceRecord68 = 0
         End Try
         Try
             ax9obj.VersionDestRecord68 = Int32.Parse(Me.T_DestRec68Version.Text)
-        Catch ex As System.FormatException
+        Catch ex As System.Exception
             ax9obj.VersionDestRecord68 = 0
         End Try
 
-        ' An empty box makes Convert.ToInt32 throw FormatException, so the defaults apply: 300
-        ' items, threshold 6, size 140000. The same defaults are used in the TextChanged handlers,
-        ' so keep them in step.
+        ' An empty box or one out of the Integer range makes Convert.ToInt32 throw, so the defaults
+        ' apply: 300 items, threshold 6, size 140000. The same defaults are used in the TextChanged
+        ' handlers, so keep them in step.
         Try
             ax9obj.MaxBundleItems = System.Convert.ToInt32(Me.T_BundleLimit.Text)
-        Catch ex As System.FormatException
+        Catch ex As System.Exception
             ax9obj.MaxBundleItems = 300
         End Try
         Try
             ax9obj.RepairThreshold = System.Convert.ToInt32(Me.T_RepairThresh.Text)
-        Catch ex As System.FormatException
+        Catch ex As System.Exception
             ax9obj.RepairThreshold = 6
         End Try
         Try
             ax9obj.MaxImageSize = System.Convert.ToInt32(Me.T_MaxImageSize.Text)
-        Catch ex As System.FormatException
+        Catch ex As System.Exception
             ax9obj.MaxImageSize = 140000
         End Try
 
@@ -549,7 +549,7 @@ Partial Public Class Form1
 
         Try
             inValue = System.Convert.ToInt32(s)
-        Catch ex As System.FormatException
+        Catch ex As System.Exception
             inValue = 300  ' default bundle limit
         End Try
         ax9obj.MaxBundleItems = inValue
@@ -557,7 +557,7 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' Non-numeric text, including an empty box, sets threshold 6.
+    ''' Non-numeric or out-of-range text, including an empty box, sets threshold 6.
     ''' </summary>
     Private Sub T_RepairThresh_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T_RepairThresh.TextChanged
         Dim s As String
@@ -567,14 +567,14 @@ Partial Public Class Form1
 
         Try
             inValue = System.Convert.ToInt32(s)
-        Catch ex As System.FormatException
+        Catch ex As System.Exception
             inValue = 6  ' default repair threshold
         End Try
         ax9obj.RepairThreshold = inValue
     End Sub
 
     ''' <summary>
-    ''' Non-numeric text, including an empty box, sets 140000.
+    ''' Non-numeric or out-of-range text, including an empty box, sets 140000.
     ''' </summary>
     Private Sub T_MaxImageSize_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T_MaxImageSize.TextChanged
         Dim s As String
@@ -586,7 +586,7 @@ Partial Public Class Form1
         Try
 
             inValue = System.Convert.ToInt32(s)
-        Catch ex As System.FormatException
+        Catch ex As System.Exception
 
             inValue = 140000 ' default repair value
         End Try

@@ -17,9 +17,6 @@ Partial Public Class Form1
         Dim iLicenseNumber As Int32, iLicenseYear As Int32, iLicenseMonth As Int32, iLicenseDay As Int32, iLicenseExpirationFlag As UInt32, lRetCode As Int32, iLicenseExpirationMode As Int32, iLicenseOptions As Int32
 
         Dim MyDlg As New AboutDialog
-        ' Opening About clears the result flag, so View Log reports no recent log until another
-        ' conversion finishes.
-        g_nActiveOperationResult = 0
         strVerString = "X9 Tools " & g_strVersionNumber
         MyDlg.AboutX9ToolsVersion.Text = strVerString
         lRetCode = ax9obj.GetVersion(strVerString, iMajor, iMinor, iRelease, iInternal)
@@ -160,9 +157,9 @@ Partial Public Class Form1
         Dim strExt As String = ""
         If T_FileName.Text.Length > 0 Then
             strExt = Path.GetExtension(T_FileName.Text)
-            ' The comparison is case-sensitive: only a lowercase ".tif" takes this branch. ".TIF"
-            ' and other extensions not matched below fall through to the X9 viewer.
-            If strExt = ".tif" Then
+            ' ".tif" and ".TIF" take this branch; extensions not matched below fall through to the
+            ' X9 viewer.
+            If strExt = ".tif" Or strExt = ".TIF" Then
                 strCmdLine = "rundll32.exe C:\WINDOWS\System32\shimgvw.dll,ImageView_Fullscreen " & T_FileName.Text
                 Try
                     Shell(strCmdLine, AppWinStyle.NormalFocus, False, -1)
@@ -775,9 +772,7 @@ Partial Public Class Form1
 
             Dim w As New RtfForm
             w.Text = "X9 Tools License"
-            ' The relative file name resolves against the process's current directory, not
-            ' necessarily the application folder.
-            w.rtbText.LoadFile("X9TOOLS_LICENSE.rtf")
+            w.rtbText.LoadFile(Path.Combine(Application.StartupPath, "X9TOOLS_LICENSE.rtf"))
             w.ShowDialog()
         Catch exc As Exception
             MessageBox.Show("Unable to view license. " & exc.Message)

@@ -17,7 +17,7 @@ Partial Public Class Form1
         ' We will pass this stuff... bad form in .net
         Dim CannedCharType As Integer
         Dim CannedOrder As Integer
-        Dim CannedTIFFOrder As Boolean
+        Dim CannedTIFFOrder As Integer
         Dim convertImages As Integer
         Dim convertNonABA As Integer
 
@@ -27,9 +27,7 @@ Partial Public Class Form1
             ' selected the value becomes 0.
             CannedCharType = C_Encoding.SelectedIndex + 1
             CannedOrder = C_ByteOrder.SelectedIndex + 1
-            ' True only when the second entry is chosen; the first entry or no selection both give
-            ' False.
-            CannedTIFFOrder = (C_TIFFByteOrder.SelectedIndex = 1)
+            CannedTIFFOrder = C_TIFFByteOrder.SelectedIndex + 1
             Dim strErrorReport As String = ""
             Dim nResults As Integer
             Dim nErrorCount As Integer
@@ -226,9 +224,9 @@ Public Class vbax9globals
             filters.Close()
             sinfo.Close()
         Catch exy As FileNotFoundException
-            Dim msgextra = "Results file creation failure: " + resultsFilename
+            logMessage("Results file creation failure: " + resultsFilename)
         Catch exx As IOException
-            Dim msgextra = "General I/O Exception with results file: " + resultsFilename
+            logMessage("General I/O Exception with results file: " + resultsFilename)
         End Try
 
     End Sub

@@ -122,7 +122,7 @@ Partial Public Class Form1
 		Try
 			' The start folder is taken from the executable's location. Any failure leaves it
 			' empty.
-			image_path = IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.CodeBase)
+			image_path = IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.Location)
 		Catch
 			image_path = String.Empty
 		End Try
@@ -661,7 +661,7 @@ Partial Public Class Form1
 			Dim hAppInst As Int32
 			Dim nEncoding As Integer
 			Dim nByteOrder As Integer
-			Dim nTIFFByteOrder As Boolean
+			Dim nTIFFByteOrder As Integer
 			Dim nReturn As Integer
 
 			Dim nErrorCount As Integer
@@ -669,9 +669,7 @@ Partial Public Class Form1
 
 			nEncoding = Me.C_Encoding.SelectedIndex + 1
 			nByteOrder = Me.C_ByteOrder.SelectedIndex + 1
-			' Unlike the other conversions, the TIFF byte order goes to this call as a Boolean:
-			' true only when the second entry (index 1) is selected.
-			nTIFFByteOrder = (Me.C_TIFFByteOrder.SelectedIndex = 1)
+			nTIFFByteOrder = Me.C_TIFFByteOrder.SelectedIndex + 1
 
 			g_nActiveOperationResult = 0
 

@@ -713,8 +713,8 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Sort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sort.Click
         g_nActiveOperationResult = 0
-        ' Progress reporting is switched off on the shared object before the sort, and it stays
-        ' off for later operations.
+        ' Progress reporting is switched off on the shared object for the sort, and set back to
+        ' Inactive at the end.
         ax9obj.ProgressStatus = X9ProgressStatus.ProgressDisable
         If (T_FileName.Text.Length > 0) Then
             Dim i32Result As Integer
@@ -745,7 +745,7 @@ Partial Public Class Form1
             MessageBox.Show("A file has not been selected", "Sort")
         End If
         ' Runs whenever the method does not return early, including when no file was selected.
-        ax9obj.ProgressStatus = X9ProgressStatus.ProgressDisable
+        ax9obj.ProgressStatus = X9ProgressStatus.Inactive
     End Sub
 
     Private Sub SortBofD_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SortBofD.MouseDown

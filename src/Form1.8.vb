@@ -66,6 +66,7 @@ Partial Public Class Form1
             ax9obj.GetMessage(nDups, strError)
             MessageBox.Show(String.Concat(strMsg, strError), "Sort Detect Dups", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
+        g_nActiveOperationResult = 1        ' Operation is complete
 
     End Sub
 
@@ -725,6 +726,7 @@ Partial Public Class Form1
             ax9obj.GetMessage(thisValue, strError)
             MessageBox.Show(String.Concat(strMsg, strError), "Item Delete")
         End If
+        g_nActiveOperationResult = 1        ' Operation is complete
 
     End Sub
 

@@ -246,7 +246,7 @@ Partial Public Class Form1
             If nAMPELic > 0 Then
                 ' This message appears once per GetLicenseEx call, after the TIFF qualifier
                 ' message, and only when rc is not positive.
-                MessageBox.Show(String.Format("AMPLib is licensed with license bits = {0}", nTIFFAsciiQualifierBits), "GetLicense Extended")
+                MessageBox.Show(String.Format("AMPLib is licensed with license bits = {0}", nAmplibBits), "GetLicense Extended")
             Else
                 MessageBox.Show("AMPLib is not licensed.", "GetLicense Extended")
             End If
@@ -273,7 +273,7 @@ Partial Public Class Form1
         Dim bConvertImages, rc, bConvertNonABAtoCredit As Integer
         Dim nX9CharType As Integer
         Dim nX9ByteOrder As Integer
-        Dim b4321 As Boolean
+        Dim b4321 As Integer
 
         ' Combo indexes are shifted by one, so the first entry maps to library value 1. With no
         ' entry selected, SelectedIndex is -1 and the value passed is 0. For example, the third
@@ -281,9 +281,8 @@ Partial Public Class Form1
         ' mapping, so the order of entries in these combos must match the library's numbering.
         nX9CharType = C_Encoding.SelectedIndex + 1
         nX9ByteOrder = C_ByteOrder.SelectedIndex + 1
-        ' This is True only when the second TIFF byte order entry is selected. Any other index,
-        ' including no selection, gives False.
-        b4321 = (C_TIFFByteOrder.SelectedIndex = 1)
+        ' The TIFF byte order takes the same shift.
+        b4321 = C_TIFFByteOrder.SelectedIndex + 1
         g_nActiveOperationResult = 0
         If T_FileName.Text.Length > 0 Then
 
@@ -309,9 +308,6 @@ Partial Public Class Form1
 
             Me.Cursor = Cursors.WaitCursor
 
-            ' CInt of a Boolean in Visual Basic gives -1 for True and 0 for False, so the TIFF
-            ' byte order flag reaches the library as -1 or 0, not 1 or 0. MergeBundles and
-            ' LimitBundles get the same conversion, so keep them consistent if it changes.
             rc = ax9obj.MergeCashLetters(T_FileName.Text, nX9CharType, nX9ByteOrder, CInt(b4321), bConvertImages, bConvertNonABAtoCredit)
 
             Me.Cursor = Cursors.Default
@@ -356,11 +352,11 @@ Partial Public Class Form1
         Dim bConvertImages, rc, bConvertNonABAtoCredit As Integer
         Dim nX9CharType As Integer
         Dim nX9ByteOrder As Integer
-        Dim b4321 As Boolean
+        Dim b4321 As Integer
 
         nX9CharType = C_Encoding.SelectedIndex + 1
         nX9ByteOrder = C_ByteOrder.SelectedIndex + 1
-        b4321 = (C_TIFFByteOrder.SelectedIndex = 1)
+        b4321 = C_TIFFByteOrder.SelectedIndex + 1
         g_nActiveOperationResult = 0
         If T_FileName.Text.Length > 0 Then
 
@@ -597,11 +593,11 @@ Partial Public Class Form1
         Dim bConvertImages, bConvertNonABAtoCredit, rc As Integer
         Dim nX9CharType As Integer
         Dim nX9ByteOrder As Integer
-        Dim b4321 As Boolean
+        Dim b4321 As Integer
 
         nX9CharType = C_Encoding.SelectedIndex + 1
         nX9ByteOrder = C_ByteOrder.SelectedIndex + 1
-        b4321 = (C_TIFFByteOrder.SelectedIndex = 1)
+        b4321 = C_TIFFByteOrder.SelectedIndex + 1
         g_nActiveOperationResult = 0
         If T_FileName.Text.Length > 0 Then
 
@@ -622,12 +618,11 @@ Partial Public Class Form1
             End If
 
             Try
-                ' Text that is not a number, including an empty box, falls back to 300 items per
-                ' bundle. Only FormatException is caught, so digits beyond the Integer range raise
-                ' OverflowException out of this handler. For example, "250" sets 250 and "" sets
+                ' Text that is not a number, including an empty box, and digits beyond the Integer
+                ' range fall back to 300 items per bundle. For example, "250" sets 250 and "" sets
                 ' 300.
                 ax9obj.MaxBundleItems = System.Convert.ToInt32(T_BundleLimit.Text)
-            Catch ex As FormatException
+            Catch ex As Exception
                 ax9obj.MaxBundleItems = 300
             End Try
             ax9obj.AccountNumber = T_AccountNumber.Text
@@ -681,10 +676,12 @@ Partial Public Class Form1
                 nCores = System.Convert.ToInt32(T_Cores.Text)
             Catch ex As FormatException
                 nCores = 1
+            Catch ex As OverflowException
+                nCores = 16
             End Try
             ' The core count is kept between 1 and 16 before Verify937ToNsfBlob. For example, "0"
-            ' or "-3" becomes 1, "32" becomes 16, and "abc" becomes 1 through the FormatException
-            ' fallback.
+            ' or "-3" becomes 1, "32" or digits beyond the Integer range become 16, and "abc"
+            ' becomes 1 through the FormatException fallback.
             If nCores <= 0 Then
                 nCores = 1
             End If
@@ -733,10 +730,9 @@ Partial Public Class Form1
 
         Try
             ' This runs on every keystroke, so each intermediate value is sent to the library
-            ' while typing. Non-numeric or empty text sets version 1, and only FormatException is
-            ' caught.
+            ' while typing. Non-numeric, empty or out-of-range text sets version 1.
             v = System.Convert.ToInt32(vStr)
-        Catch ex As FormatException
+        Catch ex As Exception
             v = 1
         End Try
         ax9obj.VersionSourceRecord61 = v
@@ -750,7 +746,7 @@ Partial Public Class Form1
 
         Try
             v = System.Convert.ToInt32(vStr)
-        Catch ex As FormatException
+        Catch ex As Exception
             v = 1
         End Try
         ax9obj.VersionDestRecord61 = v
@@ -765,7 +761,7 @@ Partial Public Class Form1
 
         Try
             nv = System.Convert.ToInt32(vStr)
-        Catch ex As FormatException
+        Catch ex As Exception
             nv = 1
         End Try
         ' Assigning an Integer to X9Record68Format is an implicit narrowing conversion. The number
@@ -783,7 +779,7 @@ Partial Public Class Form1
 
         Try
             nv = System.Convert.ToInt32(vStr)
-        Catch ex As FormatException
+        Catch ex As Exception
             nv = 1
         End Try
         v = nv
