@@ -75,15 +75,11 @@ Partial Public Class Form1
     ''' press does nothing here.
     ''' </summary>
     Private Sub B_SortDupsNoAmount_Help(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles B_SortDupsNoAmount.MouseDown
-        Dim hlpProvider As New HelpProvider
-
         If (g_nActiveHelpEnable) Then
             If (e.Button = Windows.Forms.MouseButtons.Right) Then
-                System.Windows.Forms.Application.StartupPath.ToString()
-                hlpProvider.HelpNamespace = g_strHelpPath
                 ' The keyword must match an index entry in the help file at g_strHelpPath;
                 ' KeywordIndex opens the index at that keyword.
-                Help.ShowHelp(Me, hlpProvider.HelpNamespace, HelpNavigator.KeywordIndex, "Sort Dups(No Amount)")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Sort Dups(No Amount)")
             End If
         End If
     End Sub
@@ -150,13 +146,9 @@ Partial Public Class Form1
 
 
     Private Sub B_SortMicrFields_Help(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles B_SortMicrFields.MouseDown
-        Dim hlpProvider As New HelpProvider
-
         If (g_nActiveHelpEnable) Then
             If (e.Button = Windows.Forms.MouseButtons.Right) Then
-                System.Windows.Forms.Application.StartupPath.ToString()
-                hlpProvider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpProvider.HelpNamespace, HelpNavigator.KeywordIndex, "Sort Micr Fields")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Sort Micr Fields")
             End If
         End If
     End Sub
@@ -227,13 +219,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Split_Help(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles Split.MouseDown
-        Dim hlpProvider As New HelpProvider
-
         If (g_nActiveHelpEnable) Then
             If (e.Button = Windows.Forms.MouseButtons.Right) Then
-                System.Windows.Forms.Application.StartupPath.ToString()
-                hlpProvider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpProvider.HelpNamespace, HelpNavigator.KeywordIndex, "Split")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Split")
             End If
         End If
     End Sub
@@ -281,13 +269,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Merge_Help(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles Merge.MouseDown
-        Dim hlpProvider As New HelpProvider
-
         If (g_nActiveHelpEnable) Then
             If (e.Button = Windows.Forms.MouseButtons.Right) Then   ' Right click individual 
-                System.Windows.Forms.Application.StartupPath.ToString()
-                hlpProvider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpProvider.HelpNamespace, HelpNavigator.KeywordIndex, "Merge")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Merge")
             End If
         End If
     End Sub
@@ -336,13 +320,9 @@ Partial Public Class Form1
 
 
     Private Sub SplitCashLetter_Help(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles SplitCashLetter.MouseDown
-        Dim hlpProvider As New HelpProvider
-
         If (g_nActiveHelpEnable) Then
             If (e.Button = Windows.Forms.MouseButtons.Right) Then   ' Right click individual 
-                System.Windows.Forms.Application.StartupPath.ToString()
-                hlpProvider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpProvider.HelpNamespace, HelpNavigator.KeywordIndex, "Split Cash Letter")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Split Cash Letter")
             End If
         End If
     End Sub
@@ -389,13 +369,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub GetField_Help(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles GetField.MouseDown
-        Dim hlpProvider As New HelpProvider
-
         If (g_nActiveHelpEnable) Then
             If (e.Button = Windows.Forms.MouseButtons.Right) Then   ' Right click individual 
-                System.Windows.Forms.Application.StartupPath.ToString()
-                hlpProvider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpProvider.HelpNamespace, HelpNavigator.KeywordIndex, "Get Field")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Get Field")
             End If
         End If
     End Sub
@@ -471,13 +447,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub SetField_Help(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles SetField.MouseDown
-        Dim hlpProvider As New HelpProvider
-
         If (g_nActiveHelpEnable) Then
             If (e.Button = Windows.Forms.MouseButtons.Right) Then   ' Right click individual 
-                System.Windows.Forms.Application.StartupPath.ToString()
-                hlpProvider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpProvider.HelpNamespace, HelpNavigator.KeywordIndex, "Set Field")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Set Field")
             End If
         End If
     End Sub
@@ -543,13 +515,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub SetAllFields_Help(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles SetAllFields.MouseDown
-        Dim hlpProvider As New HelpProvider
-
         If (g_nActiveHelpEnable) Then
             If (e.Button = Windows.Forms.MouseButtons.Right) Then   ' Right click individual 
-                System.Windows.Forms.Application.StartupPath.ToString()
-                hlpProvider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpProvider.HelpNamespace, HelpNavigator.KeywordIndex, "Set All Fields")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Set All Fields")
             End If
         End If
     End Sub
@@ -605,13 +573,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ItemCopy_Help(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles ItemCopy.MouseDown
-        Dim hlpProvider As New HelpProvider
-
         If (g_nActiveHelpEnable) Then
             If (e.Button = Windows.Forms.MouseButtons.Right) Then   ' Right click individual 
-                System.Windows.Forms.Application.StartupPath.ToString()
-                hlpProvider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpProvider.HelpNamespace, HelpNavigator.KeywordIndex, "Item Copy")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Item Copy")
             End If
         End If
     End Sub
@@ -669,13 +633,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ItemDelete_Help(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles ItemDelete.MouseDown
-        Dim hlpProvider As New HelpProvider
-
         If (g_nActiveHelpEnable) Then
             If (e.Button = Windows.Forms.MouseButtons.Right) Then   ' Right click individual 
-                System.Windows.Forms.Application.StartupPath.ToString()
-                hlpProvider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpProvider.HelpNamespace, HelpNavigator.KeywordIndex, "Item Delete")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Item Delete")
             End If
         End If
     End Sub
@@ -732,13 +692,9 @@ Partial Public Class Form1
 
 
     Private Sub ListCopy_Help(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles ListCopy.MouseDown
-        Dim hlpProvider As New HelpProvider
-
         If (g_nActiveHelpEnable) Then
             If (e.Button = Windows.Forms.MouseButtons.Right) Then   ' Right click individual 
-                System.Windows.Forms.Application.StartupPath.ToString()
-                hlpProvider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpProvider.HelpNamespace, HelpNavigator.KeywordIndex, "List Copy")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "List Copy")
             End If
         End If
     End Sub
@@ -781,13 +737,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ListDelete_Help(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles ListDelete.MouseDown
-        Dim hlpProvider As New HelpProvider
-
         If (g_nActiveHelpEnable) Then
             If (e.Button = Windows.Forms.MouseButtons.Right) Then   ' Right click individual 
-                System.Windows.Forms.Application.StartupPath.ToString()
-                hlpProvider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpProvider.HelpNamespace, HelpNavigator.KeywordIndex, "List Delete")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "List Delete")
             End If
         End If
     End Sub
@@ -829,13 +781,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TestAddDup_Help(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles TestAddDup.MouseDown
-        Dim hlpProvider As New HelpProvider
-
         If (g_nActiveHelpEnable) Then
             If (e.Button = Windows.Forms.MouseButtons.Right) Then   ' Right click individual 
-                System.Windows.Forms.Application.StartupPath.ToString()
-                hlpProvider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpProvider.HelpNamespace, HelpNavigator.KeywordIndex, "Test Add Dup")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Test Add Dup")
             End If
         End If
     End Sub
@@ -889,13 +837,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TestDup_Help(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles TestDup.MouseDown
-        Dim hlpProvider As New HelpProvider
-
         If (g_nActiveHelpEnable) Then
             If (e.Button = Windows.Forms.MouseButtons.Right) Then   ' Right click individual 
-                System.Windows.Forms.Application.StartupPath.ToString()
-                hlpProvider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpProvider.HelpNamespace, HelpNavigator.KeywordIndex, "Test Dup")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Test Dup")
             End If
         End If
     End Sub
@@ -947,13 +891,9 @@ Partial Public Class Form1
     ''' This handler only opens the Test Print Ready help topic.
     ''' </summary>
     Private Sub TestPrintReady_Help(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles TestPrintReady.MouseDown
-        Dim hlpProvider As New HelpProvider
-
         If (g_nActiveHelpEnable) Then
             If (e.Button = Windows.Forms.MouseButtons.Right) Then   ' Right click individual 
-                System.Windows.Forms.Application.StartupPath.ToString()
-                hlpProvider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpProvider.HelpNamespace, HelpNavigator.KeywordIndex, "Test Print Ready")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Test Print Ready")
             End If
         End If
     End Sub

@@ -170,13 +170,10 @@ Partial Public Class Form1
 	''' the operation.
 	''' </summary>
 	Private Sub Append937_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Append937.MouseDown
-		Dim hp As New Windows.Forms.HelpProvider()
 		If (g_nActiveHelpEnable <> 0) Then
 			If (e.Button = MouseButtons.Right) Then
-				' A new HelpProvider is created for each press. Only its HelpNamespace is used,
-				' set from g_strHelpPath, and the keyword picks the index entry.
-				hp.HelpNamespace = g_strHelpPath
-				Windows.Forms.Help.ShowHelp(Me, hp.HelpNamespace, HelpNavigator.KeywordIndex, "Append 9.37")
+				' The keyword picks the index entry of the help file at g_strHelpPath.
+				Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Append 9.37")
 			End If
 		End If
 	End Sub
@@ -226,11 +223,9 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub AppendCSV_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles AppendCSV.MouseDown
-		Dim hp As New Windows.Forms.HelpProvider()
 		If (g_nActiveHelpEnable <> 0) Then
 			If (e.Button = MouseButtons.Right) Then
-				hp.HelpNamespace = g_strHelpPath
-				Windows.Forms.Help.ShowHelp(Me, hp.HelpNamespace, HelpNavigator.KeywordIndex, "Append CSV")
+				Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Append CSV")
 			End If
 		End If
 	End Sub
@@ -272,11 +267,9 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub Prepend937_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Prepend937.MouseDown
-		Dim hp As New Windows.Forms.HelpProvider()
 		If (g_nActiveHelpEnable <> 0) Then
 			If (e.Button = MouseButtons.Right) Then
-				hp.HelpNamespace = g_strHelpPath
-				Windows.Forms.Help.ShowHelp(Me, hp.HelpNamespace, HelpNavigator.KeywordIndex, "Prepend 9.37")
+				Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Prepend 9.37")
 			End If
 		End If
 	End Sub
@@ -315,12 +308,9 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub PrependCSV_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PrependCSV.MouseDown
-		Dim hp As New Windows.Forms.HelpProvider()
 		If (g_nActiveHelpEnable <> 0) Then
 			If (e.Button = MouseButtons.Right) Then
-				Application.StartupPath.ToString()
-				hp.HelpNamespace = g_strHelpPath
-				Windows.Forms.Help.ShowHelp(Me, hp.HelpNamespace, HelpNavigator.KeywordIndex, "Prepend CSV")
+				Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Prepend CSV")
 			End If
 		End If
 	End Sub
@@ -359,12 +349,9 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub ConvertToCSVSit_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ConvertToCSVSit.MouseDown
-		Dim hp As New Windows.Forms.HelpProvider()
 		If (g_nActiveHelpEnable <> 0) Then
 			If (e.Button = MouseButtons.Right) Then
-				Application.StartupPath.ToString()
-				hp.HelpNamespace = g_strHelpPath
-				Windows.Forms.Help.ShowHelp(Me, hp.HelpNamespace, HelpNavigator.KeywordIndex, "Convert To CSV/Sit")
+				Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Convert To CSV/Sit")
 			End If
 		End If
 	End Sub
@@ -396,12 +383,9 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub ConvertToCSVBlob_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ConvertToCSVBlob.MouseDown
-		Dim hp As New Windows.Forms.HelpProvider()
 		If (g_nActiveHelpEnable <> 0) Then
 			If (e.Button = MouseButtons.Right) Then
-				Application.StartupPath.ToString()
-				hp.HelpNamespace = g_strHelpPath
-				Windows.Forms.Help.ShowHelp(Me, hp.HelpNamespace, HelpNavigator.KeywordIndex, "Convert To CSV/Blob")
+				Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Convert To CSV/Blob")
 			End If
 		End If
 	End Sub
@@ -429,12 +413,9 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub ConvertFromCSV_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ConvertFromCSV.MouseDown
-		Dim hp As New Windows.Forms.HelpProvider()
 		If (g_nActiveHelpEnable <> 0) Then
 			If (e.Button = MouseButtons.Right) Then
-				Application.StartupPath.ToString()
-				hp.HelpNamespace = g_strHelpPath
-				Windows.Forms.Help.ShowHelp(Me, hp.HelpNamespace, HelpNavigator.KeywordIndex, "Convert From CSV")
+				Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Convert From CSV")
 			End If
 		End If
 	End Sub
@@ -474,12 +455,9 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub ConvertToSOP_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ConvertToSOP.MouseDown
-		Dim hp As New Windows.Forms.HelpProvider()
 		If (g_nActiveHelpEnable <> 0) Then
 			If (e.Button = MouseButtons.Right) Then
-				Application.StartupPath.ToString()
-				hp.HelpNamespace = g_strHelpPath
-				Windows.Forms.Help.ShowHelp(Me, hp.HelpNamespace, HelpNavigator.KeywordIndex, "Convert To SOP")
+				Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Convert To SOP")
 			End If
 		End If
 	End Sub
@@ -512,12 +490,9 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub ConvertToNSFSit_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ConvertToNSFSit.MouseDown
-		Dim hp As New Windows.Forms.HelpProvider()
 		If (g_nActiveHelpEnable <> 0) Then
 			If (e.Button = MouseButtons.Right) Then
-				Application.StartupPath.ToString()
-				hp.HelpNamespace = g_strHelpPath
-				Windows.Forms.Help.ShowHelp(Me, hp.HelpNamespace, HelpNavigator.KeywordIndex, "Convert To NSF/Sit")
+				Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Convert To NSF/Sit")
 			End If
 		End If
 	End Sub
@@ -549,12 +524,9 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub ConvertToNSFBlob_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ConvertToNSFBlob.MouseDown
-		Dim hp As New Windows.Forms.HelpProvider()
 		If (g_nActiveHelpEnable <> 0) Then
 			If (e.Button = MouseButtons.Right) Then
-				Application.StartupPath.ToString()
-				hp.HelpNamespace = g_strHelpPath
-				Windows.Forms.Help.ShowHelp(Me, hp.HelpNamespace, HelpNavigator.KeywordIndex, "Convert To NSF/Blob")
+				Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Convert To NSF/Blob")
 			End If
 		End If
 	End Sub
@@ -586,12 +558,9 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub ConvertFromNSF_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ConvertFromNSF.MouseDown
-		Dim hp As New Windows.Forms.HelpProvider()
 		If (g_nActiveHelpEnable <> 0) Then
 			If (e.Button = MouseButtons.Right) Then
-				Application.StartupPath.ToString()
-				hp.HelpNamespace = g_strHelpPath
-				Windows.Forms.Help.ShowHelp(Me, hp.HelpNamespace, HelpNavigator.KeywordIndex, "Convert From NSF")
+				Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Convert From NSF")
 			End If
 		End If
 	End Sub
@@ -640,12 +609,9 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub ConvertFrom937_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ConvertFrom937.MouseDown
-		Dim hp As New Windows.Forms.HelpProvider()
 		If (g_nActiveHelpEnable <> 0) Then
 			If (e.Button = MouseButtons.Right) Then
-				Application.StartupPath.ToString()
-				hp.HelpNamespace = g_strHelpPath
-				Windows.Forms.Help.ShowHelp(Me, hp.HelpNamespace, HelpNavigator.KeywordIndex, "Convert From 9.37")
+				Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Convert From 9.37")
 			End If
 		End If
 	End Sub
@@ -755,12 +721,9 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub ConvertTo180_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ConvertTo180.MouseDown
-		Dim hp As New Windows.Forms.HelpProvider()
 		If (g_nActiveHelpEnable <> 0) Then
 			If (e.Button = MouseButtons.Right) Then
-				Application.StartupPath.ToString()
-				hp.HelpNamespace = g_strHelpPath
-				Windows.Forms.Help.ShowHelp(Me, hp.HelpNamespace, HelpNavigator.KeywordIndex, "Convert To 180")
+				Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Convert To 180")
 			End If
 		End If
 	End Sub

@@ -52,35 +52,21 @@ Partial Public Class Form1
 #End Region
 
 #Region "CONTENTS"
-    ''' <summary>
-    ''' HelpProvider only holds the help file path here; Help.ShowHelp does the work.
-    ''' </summary>
     Private Sub MenuHelpContents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuHelpContents.Click
-        Dim hlpprovider As New HelpProvider
-
-        Dim appstartpath As String = Application.StartupPath.ToString
-        hlpprovider.HelpNamespace = g_strHelpPath
-
-        Help.ShowHelp(Me, hlpprovider.HelpNamespace, HelpNavigator.TableOfContents)
+        Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.TableOfContents)
     End Sub
 #End Region
 
 #Region "INDEX"
     Private Sub MenuHelpIndex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuHelpIndex.Click
-        Dim hlpprovider As New HelpProvider
-        hlpprovider.HelpNamespace = g_strHelpPath
-        Help.ShowHelp(Me, hlpprovider.HelpNamespace, HelpNavigator.Index)
+        Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.Index)
     End Sub
 #End Region
 
 #Region "SEARCH"
     Private Sub MenuHelpSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuHelpSearch.Click
-        Dim hlpprovider As New HelpProvider
-
-        Dim appstartpath As String = Application.StartupPath.ToString
-        hlpprovider.HelpNamespace = g_strHelpPath
         ' Find with an empty parameter opens the search page with no preset search text.
-        Help.ShowHelp(Me, hlpprovider.HelpNamespace, HelpNavigator.Find, "")
+        Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.Find, "")
     End Sub
 #End Region
 #End Region
@@ -549,22 +535,16 @@ Partial Public Class Form1
     ''' enabled. A left-click still raises Click as usual.
     ''' </summary>
     Private Sub B_ConvertToMal_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B_ConvertToMal.MouseDown
-        Dim hlpprovider As New HelpProvider
         If g_nActiveHelpEnable Then
             If e.Button = System.Windows.Forms.MouseButtons.Right Then
-                Dim appstartpath As String = Application.StartupPath.ToString
-                hlpprovider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpprovider.HelpNamespace, HelpNavigator.KeywordIndex, "Convert To Mal")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Convert To Mal")
             End If
         End If
     End Sub
     Private Sub B_ConvertFromMal_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B_ConvertFromMal.MouseDown
-        Dim hlpprovider As New HelpProvider
         If g_nActiveHelpEnable Then
             If e.Button = System.Windows.Forms.MouseButtons.Right Then
-                Dim appstartpath As String = Application.StartupPath.ToString
-                hlpprovider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpprovider.HelpNamespace, HelpNavigator.KeywordIndex, "Convert From Mal")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Convert From Mal")
             End If
         End If
     End Sub
@@ -701,12 +681,9 @@ Partial Public Class Form1
         Next
     End Sub
     Private Sub B_Endorse937_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B_Endorse937.MouseDown
-        Dim hlpprovider As New HelpProvider
         If g_nActiveHelpEnable Then
             If e.Button = System.Windows.Forms.MouseButtons.Right Then
-                Dim appstartpath As String = Application.StartupPath.ToString
-                hlpprovider.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlpprovider.HelpNamespace, HelpNavigator.KeywordIndex, "Endorse 9.37")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Endorse 9.37")
             End If
         End If
     End Sub

@@ -56,18 +56,14 @@ Partial Public Class Form1
     ''' so a right press shows help without running the operation.
     ''' </summary>
     Private Sub SelectItem937_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SelectItem937.MouseDown
-        Dim hlp As HelpProvider = New HelpProvider
-
         If (g_nActiveHelpEnable = 0) Then
             Return
         End If
         ' MouseDown fires for every mouse button, so only the right button is acted on here.
         If e.Button = MouseButtons.Right Then
-            Application.StartupPath.ToString()
-            hlp.HelpNamespace = g_strHelpPath
             ' KeywordIndex opens the help file's index at this keyword. If the keyword is not in
             ' the index, the index opens without a matching topic.
-            Help.ShowHelp(Me, hlp.HelpNamespace, HelpNavigator.KeywordIndex, "Select Item 9.37")
+            Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Select Item 9.37")
         End If
     End Sub
 
@@ -117,15 +113,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub SelectItemCSV_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SelectItemCSV.MouseDown
-        Dim hlp As HelpProvider = New HelpProvider
-
         If (g_nActiveHelpEnable = 0) Then
             Return
         End If
         If e.Button = MouseButtons.Right Then
-            Application.StartupPath.ToString()
-            hlp.HelpNamespace = g_strHelpPath
-            Help.ShowHelp(Me, hlp.HelpNamespace, HelpNavigator.KeywordIndex, "Select Item CSV")
+            Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Select Item CSV")
         End If
     End Sub
 
@@ -168,15 +160,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub SelectList937_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SelectList937.MouseDown
-        Dim hlp As HelpProvider = New HelpProvider
-
         If (g_nActiveHelpEnable = 0) Then
             Return
         End If
         If e.Button = MouseButtons.Right Then
-            Application.StartupPath.ToString()
-            hlp.HelpNamespace = g_strHelpPath
-            Help.ShowHelp(Me, hlp.HelpNamespace, HelpNavigator.KeywordIndex, "Select List 9.37")
+            Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Select List 9.37")
         End If
     End Sub
 
@@ -208,15 +196,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub SelectListCSV_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SelectListCSV.MouseDown
-        Dim hlp As HelpProvider = New HelpProvider
-
         If (g_nActiveHelpEnable = 0) Then
             Return
         End If
         If e.Button = MouseButtons.Right Then
-            Application.StartupPath.ToString()
-            hlp.HelpNamespace = g_strHelpPath
-            Help.ShowHelp(Me, hlp.HelpNamespace, HelpNavigator.KeywordIndex, "Select List CSV")
+            Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Select List CSV")
         End If
     End Sub
 
@@ -247,15 +231,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub FindPick937_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FindPick937.MouseDown
-        Dim hlp As HelpProvider = New HelpProvider
-
         If (g_nActiveHelpEnable = 0) Then
             Return
         End If
         If e.Button = MouseButtons.Right Then
-            Application.StartupPath.ToString()
-            hlp.HelpNamespace = g_strHelpPath
-            Help.ShowHelp(Me, hlp.HelpNamespace, HelpNavigator.KeywordIndex, "Find Pick 9.37")
+            Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Find Pick 9.37")
         End If
     End Sub
 
@@ -299,15 +279,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub WriteReturn_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles WriteReturn.MouseDown
-        Dim hlp As HelpProvider = New HelpProvider
-
         If (g_nActiveHelpEnable = 0) Then
             Return
         End If
         If e.Button = MouseButtons.Right Then
-            Application.StartupPath.ToString()
-            hlp.HelpNamespace = g_strHelpPath
-            Help.ShowHelp(Me, hlp.HelpNamespace, HelpNavigator.KeywordIndex, "Write Return")
+            Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Write Return")
         End If
     End Sub
 
@@ -354,13 +330,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub WriteReturnItem_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles WriteReturnItem.MouseDown
-        Dim hlp As HelpProvider = New HelpProvider
-
         If (g_nActiveHelpEnable <> 0) Then
             If e.Button = MouseButtons.Right Then
-                Application.StartupPath.ToString()
-                hlp.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlp.HelpNamespace, HelpNavigator.KeywordIndex, "Write Return Item")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Write Return Item")
             End If
         End If
     End Sub
@@ -424,12 +396,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub WriteReturnFindList_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles WriteReturnFindList.MouseDown
-        Dim hlp As HelpProvider = New HelpProvider
-
         If (g_nActiveHelpEnable <> 0) Then
             If e.Button = MouseButtons.Right Then
-                hlp.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlp.HelpNamespace, HelpNavigator.KeywordIndex, "Write Return Find List")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Write Return Find List")
             End If
         End If
     End Sub
@@ -490,12 +459,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub GetFileType_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GetFileType.MouseDown
-        Dim hlp As HelpProvider = New HelpProvider
-
         If (g_nActiveHelpEnable <> 0) Then
             If e.Button = MouseButtons.Right Then
-                hlp.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlp.HelpNamespace, HelpNavigator.KeywordIndex, "Get File Type")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Get File Type")
             End If
         End If
     End Sub
@@ -573,12 +539,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Balance_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Balance.MouseDown
-        Dim hlp As HelpProvider = New HelpProvider
-
         If (g_nActiveHelpEnable <> 0) Then
             If e.Button = MouseButtons.Right Then
-                hlp.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlp.HelpNamespace, HelpNavigator.KeywordIndex, "Balance")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Balance")
             End If
         End If
     End Sub
@@ -609,15 +572,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TestBalance_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TestBalance.MouseDown
-        Dim hlp As HelpProvider = New HelpProvider
-
         If (g_nActiveHelpEnable = 0) Then
             Return
         End If
         If e.Button = MouseButtons.Right Then
-            Application.StartupPath.ToString()
-            hlp.HelpNamespace = g_strHelpPath
-            Help.ShowHelp(Me, hlp.HelpNamespace, HelpNavigator.KeywordIndex, "Test Balance")
+            Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Test Balance")
         End If
     End Sub
 
@@ -647,12 +606,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub CutterSort_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CutterSort.MouseDown
-        Dim hlp As HelpProvider = New HelpProvider
-
         If (g_nActiveHelpEnable <> 0) Then
             If e.Button = MouseButtons.Right Then
-                hlp.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlp.HelpNamespace, HelpNavigator.KeywordIndex, "Cutter Sort")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Cutter Sort")
             End If
         End If
     End Sub
@@ -695,16 +651,12 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Sort_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Sort.MouseDown
-        Dim hlp As HelpProvider = New HelpProvider
-
         If (g_nActiveHelpEnable = 0) Then
             Return
         End If
         If e.Button = MouseButtons.Right Then
-            Application.StartupPath.ToString()
-            hlp.HelpNamespace = g_strHelpPath
             ' This button opens the "Sort Payor" help topic, not a topic named after the button.
-            Help.ShowHelp(Me, hlp.HelpNamespace, HelpNavigator.KeywordIndex, "Sort Payor")
+            Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Sort Payor")
         End If
     End Sub
 
@@ -749,13 +701,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub SortBofD_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SortBofD.MouseDown
-        Dim hlp As HelpProvider = New HelpProvider
-
         If (g_nActiveHelpEnable <> 0) Then
             If e.Button = MouseButtons.Right Then
-                Application.StartupPath.ToString()
-                hlp.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlp.HelpNamespace, HelpNavigator.KeywordIndex, "Sort BofD")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Sort BofD")
             End If
         End If
     End Sub
@@ -800,13 +748,9 @@ Partial Public Class Form1
     ''' g_nActiveOperationResult to 1.
     ''' </summary>
     Private Sub B_SortDetectDups_Help(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B_SortDetectDups.MouseDown
-        Dim hlp As HelpProvider = New HelpProvider
-
         If (g_nActiveHelpEnable <> 0) Then
             If e.Button = MouseButtons.Right Then
-                Application.StartupPath.ToString()
-                hlp.HelpNamespace = g_strHelpPath
-                Help.ShowHelp(Me, hlp.HelpNamespace, HelpNavigator.KeywordIndex, "Sort/Detect Dups")
+                Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Sort/Detect Dups")
             Else
                 g_nActiveOperationResult = 1
             End If

@@ -48,16 +48,10 @@ Partial Public Class Form1
     ''' the same pattern with a different keyword.
     ''' </summary>
     Private Sub TestExchangeReady_Help(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TestExchangeReady.MouseDown
-        Dim helpProvider1 As New HelpProvider
         If g_nActiveHelpEnable Then
             If e.Button = MouseButtons.Right Then
-                'OK, which HTML file ? Use full URL if you want to affect all windows, 
-                'else, it will launch as a separate window
-                Application.StartupPath.ToString()
-                helpProvider1.HelpNamespace = g_strHelpPath
-
                 'Open the HTML file on the specific page
-                System.Windows.Forms.Help.ShowHelp(Me, helpProvider1.HelpNamespace, HelpNavigator.KeywordIndex, "Test Exchange Ready")
+                System.Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Test Exchange Ready")
             End If
         End If
     End Sub
@@ -164,16 +158,10 @@ Partial Public Class Form1
     End Sub
 
     Private Sub GetVersion_Help(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GetVersion.MouseDown
-        Dim helpProvider1 As New HelpProvider
         If g_nActiveHelpEnable Then
             If e.Button = MouseButtons.Right Then
-                'OK, which HTML file ? Use full URL if you want to affect all windows, 
-                'else, it will launch as a separate window
-                Application.StartupPath.ToString()
-                helpProvider1.HelpNamespace = g_strHelpPath
-
                 'Open the HTML file on the specific page
-                System.Windows.Forms.Help.ShowHelp(Me, helpProvider1.HelpNamespace, HelpNavigator.KeywordIndex, "Get Version")
+                System.Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Get Version")
             End If
         End If
     End Sub
@@ -254,16 +242,10 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MergeCL_Help(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MergeCL.MouseDown
-        Dim helpProvider1 As New HelpProvider
         If g_nActiveHelpEnable Then
             If e.Button = MouseButtons.Right Then
-                'OK, which HTML file ? Use full URL if you want to affect all windows, 
-                'else, it will launch as a separate window
-                Application.StartupPath.ToString()
-                helpProvider1.HelpNamespace = g_strHelpPath
-
                 'Open the HTML file on the specific page
-                System.Windows.Forms.Help.ShowHelp(Me, helpProvider1.HelpNamespace, HelpNavigator.KeywordIndex, "Merge Cash Letters")
+                System.Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Merge Cash Letters")
             End If
         End If
     End Sub
@@ -334,16 +316,10 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MergeBundle_Help(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MergeBundle.MouseDown
-        Dim helpProvider1 As New HelpProvider
         If g_nActiveHelpEnable Then
             If e.Button = MouseButtons.Right Then
-                'OK, which HTML file ? Use full URL if you want to affect all windows, 
-                'else, it will launch as a separate window
-                Application.StartupPath.ToString()
-                helpProvider1.HelpNamespace = g_strHelpPath
-
                 'Open the HTML file on the specific page
-                System.Windows.Forms.Help.ShowHelp(Me, helpProvider1.HelpNamespace, HelpNavigator.KeywordIndex, "Merge Bundles")
+                System.Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Merge Bundles")
             End If
         End If
     End Sub
@@ -399,16 +375,10 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MergeList_Help(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Dim helpProvider1 As New HelpProvider
         If g_nActiveHelpEnable Then
             If e.Button = MouseButtons.Right Then
-                'OK, which HTML file ? Use full URL if you want to affect all windows, 
-                'else, it will launch as a separate window
-                Application.StartupPath.ToString()
-                helpProvider1.HelpNamespace = g_strHelpPath
-
                 'Open the HTML file on the specific page
-                System.Windows.Forms.Help.ShowHelp(Me, helpProvider1.HelpNamespace, HelpNavigator.KeywordIndex, "Merge List")
+                System.Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Merge List")
             End If
         End If
     End Sub
@@ -464,16 +434,10 @@ Partial Public Class Form1
     ''' This is wired to the MergeList button's MouseDown and opens the "Merge Files" help topic.
     ''' </summary>
     Private Sub MergeFiles_Help(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MergeList.MouseDown
-        Dim helpProvider1 As New HelpProvider
         If g_nActiveHelpEnable Then
             If e.Button = MouseButtons.Right Then
-                'OK, which HTML file ? Use full URL if you want to affect all windows, 
-                'else, it will launch as a separate window
-                Application.StartupPath.ToString()
-                helpProvider1.HelpNamespace = g_strHelpPath
-
                 'Open the HTML file on the specific page
-                System.Windows.Forms.Help.ShowHelp(Me, helpProvider1.HelpNamespace, HelpNavigator.KeywordIndex, "Merge Files")
+                System.Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Merge Files")
             End If
         End If
     End Sub
@@ -534,16 +498,10 @@ Partial Public Class Form1
     End Sub
 
     Private Sub NotCorrectableList_Help(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NotCorrectableList.MouseDown
-        Dim helpProvider1 As New HelpProvider
         If g_nActiveHelpEnable Then
             If e.Button = MouseButtons.Right Then
-                'OK, which HTML file ? Use full URL if you want to affect all windows, 
-                'else, it will launch as a separate window
-                Application.StartupPath.ToString()
-                helpProvider1.HelpNamespace = g_strHelpPath
-
                 'Open the HTML file on the specific page
-                System.Windows.Forms.Help.ShowHelp(Me, helpProvider1.HelpNamespace, HelpNavigator.KeywordIndex, "Not Correctable List")
+                System.Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Not Correctable List")
             End If
         End If
     End Sub
@@ -574,16 +532,10 @@ Partial Public Class Form1
     End Sub
 
     Private Sub LimitBundle_Help(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LimitBundle.MouseDown
-        Dim helpProvider1 As New HelpProvider
         If g_nActiveHelpEnable Then
             If e.Button = MouseButtons.Right Then
-                'OK, which HTML file ? Use full URL if you want to affect all windows, 
-                'else, it will launch as a separate window
-                Application.StartupPath.ToString()
-                helpProvider1.HelpNamespace = g_strHelpPath
-
                 'Open the HTML file on the specific page
-                System.Windows.Forms.Help.ShowHelp(Me, helpProvider1.HelpNamespace, HelpNavigator.KeywordIndex, "Limit Bundles")
+                System.Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Limit Bundles")
             End If
         End If
     End Sub
@@ -651,16 +603,10 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Verify937NsfBlob_Help(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Verify937NsfBlob.MouseDown
-        Dim helpProvider1 As New HelpProvider
         If g_nActiveHelpEnable Then
             If e.Button = MouseButtons.Right Then
-                'OK, which HTML file ? Use full URL if you want to affect all windows, 
-                'else, it will launch as a separate window
-                Application.StartupPath.ToString()
-                helpProvider1.HelpNamespace = g_strHelpPath
-
                 'Open the HTML file on the specific page
-                System.Windows.Forms.Help.ShowHelp(Me, helpProvider1.HelpNamespace, HelpNavigator.KeywordIndex, "Verify 9.37 Nsf/Blob")
+                System.Windows.Forms.Help.ShowHelp(Me, g_strHelpPath, HelpNavigator.KeywordIndex, "Verify 9.37 Nsf/Blob")
             End If
         End If
     End Sub
