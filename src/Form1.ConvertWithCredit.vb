@@ -70,7 +70,7 @@ Partial Public Class Form1
             ax9obj.DestinationFile = T_NewDestFileName.Text
             ' Marks the credit conversion as the operation in progress; it is reset to 0 at the
             ' end of this handler.
-            g_nActiveOperation = 2
+            g_nActiveOperation = ACT_CONVERT
             ' this passing of the window handle can't be right
             Dim pointOurEXE As IntPtr = Marshal.GetHINSTANCE(System.Reflection.Assembly.GetExecutingAssembly().GetModules()(0))
             ax9obj.StartProgressDialog(Me.Handle, CInt(pointOurEXE), "Convert With Credit Progress")
@@ -114,7 +114,7 @@ Partial Public Class Form1
             MessageBox.Show("A file has not been selected", "Convert With Credit")
         End If
 
-        g_nActiveOperation = 0
+        g_nActiveOperation = ACT_NONE
         ' This runs after every click, including when no file was chosen, so each run starts from
         ' an undefined status.
         ax9obj.ProgressStatus = X9ProgressStatus.bXIP_STATUS_UNDEFINED

@@ -433,11 +433,10 @@ Partial Public Class Form1
 			nTIFFByteOrder = Me.C_TIFFByteOrder.SelectedIndex + 1
 			g_nActiveOperationResult = 0
 			' The value 2 marks a conversion in progress. It is reset to 0 once the call returns.
-			g_nActiveOperation = 2
-			Marshal.GetHINSTANCE(System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0))
+			g_nActiveOperation = ACT_CONVERT
 			Me.Cursor = Cursors.WaitCursor
 			nResult = ax9obj.ConvertFromCsv(Me.T_FileName.Text, nEncoding, nByteOrder, nTIFFByteOrder)
-			g_nActiveOperation = 0
+			g_nActiveOperation = ACT_NONE
 			Me.Cursor = Cursors.Default
 			If (nResult = 0) Then
 				MessageBox.Show("Completed successfully.", "Convert From CSV")
@@ -501,13 +500,11 @@ Partial Public Class Form1
 		If (Me.T_FileName.Text.Length > 0) Then
 			Dim nResult As Integer
 			g_nActiveOperationResult = 0
-			g_nActiveOperation = 2
-			Marshal.GetHINSTANCE(System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0))
+			g_nActiveOperation = ACT_CONVERT
 			Me.Cursor = Cursors.WaitCursor
 			nResult = ax9obj.ConvertToNsfSit(Me.T_FileName.Text)
 			Me.Cursor = Cursors.Default
-			g_nActiveOperation = 0
-			Me.Cursor = Cursors.Default
+			g_nActiveOperation = ACT_NONE
 			If (nResult = 0) Then
 				MessageBox.Show("Completed successfully.", "Convert To Nsf/Sit")
 			Else
@@ -535,13 +532,11 @@ Partial Public Class Form1
 		If (Me.T_FileName.Text.Length > 0) Then
 			Dim nResult As Integer
 			g_nActiveOperationResult = 0
-			g_nActiveOperation = 2
-			Marshal.GetHINSTANCE(System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0))
+			g_nActiveOperation = ACT_CONVERT
 			Me.Cursor = Cursors.WaitCursor
 			nResult = ax9obj.ConvertToNsfBlob(Me.T_FileName.Text)
 			Me.Cursor = Cursors.Default
-			g_nActiveOperation = 0
-			Me.Cursor = Cursors.Default
+			g_nActiveOperation = ACT_NONE
 			If (nResult = 0) Then
 				MessageBox.Show("Completed successfully.", "Convert To Nsf/Blob")
 			Else
@@ -584,13 +579,12 @@ Partial Public Class Form1
 			' of ConvertFromNsf.
 			ax9obj.AccountNumber = T_AccountNumber.Text
 
-			g_nActiveOperation = 2
-			Marshal.GetHINSTANCE(System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0))
+			g_nActiveOperation = ACT_CONVERT
 			Me.Cursor = Cursors.WaitCursor
 
 			nResult = ax9obj.ConvertFromNsf(Me.T_FileName.Text, Me.T_DestinationRouting.Text, Me.T_CreatorRouting.Text, Me.T_Sequence.Text, bFederal, nEncoding, nByteOrder)
 
-			g_nActiveOperation = 0
+			g_nActiveOperation = ACT_NONE
 			Me.Cursor = Cursors.Default
 			If (nResult = 0) Then
 				MessageBox.Show("Completed successfully.", "Convert From Nsf")
@@ -672,7 +666,7 @@ Partial Public Class Form1
 
 			Dim hAppInstancePointer As IntPtr
 
-			g_nActiveOperation = 2
+			g_nActiveOperation = ACT_CONVERT
 
 			hAppInstancePointer = Marshal.GetHINSTANCE(System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0))
 			' The handle is narrowed to a 32-bit integer for StartProgressDialog. The
@@ -715,7 +709,7 @@ Partial Public Class Form1
 		Else
 			MessageBox.Show("A file has not been selected", "Convert From 937")
 		End If
-		g_nActiveOperation = 0
+		g_nActiveOperation = ACT_NONE
 		ax9obj.ProgressStatus = X9ProgressStatus.Inactive
 
 	End Sub

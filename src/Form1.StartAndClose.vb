@@ -209,7 +209,7 @@ Partial Public Class Form1
     ''' active, with File > Exit's message.
     ''' </summary>
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        If (g_nActiveOperation <> 0) Then
+        If (g_nActiveOperation <> ACT_NONE) Then
             e.Cancel = True
             MenuExit_Click(sender, e)
         End If
@@ -222,14 +222,14 @@ Partial Public Class Form1
         '   Check for case where user cancels before operation completes. 
         '   If Operation not done then Cancel Operation, otherwise Exit is allowed
         '
-        If (g_nActiveOperation <> 0) Then
+        If (g_nActiveOperation <> ACT_NONE) Then
             ' While an operation is active, settings are not saved and the base Dispose does not
-            ' run. Disposal only goes ahead once g_nActiveOperation is 0.
-            If (g_nActiveOperation = 1) Then
+            ' run. Disposal only goes ahead once g_nActiveOperation is ACT_NONE.
+            If (g_nActiveOperation = ACT_TEST) Then
                 MessageBox.Show("There is a test operation in progress. Use Cancel Current Operation under the File menu and then try again.", "X9Tools Exit", MessageBoxButtons.OK, MessageBoxIcon.Question)
-            ElseIf (g_nActiveOperation = 2) Then
+            ElseIf (g_nActiveOperation = ACT_CONVERT) Then
                 MessageBox.Show("There is a conversion operation in progress. Use Cancel Current Operation under the File menu and then try again.", "X9Tools Exit", MessageBoxButtons.OK, MessageBoxIcon.Question)
-            ElseIf (g_nActiveOperation = 3) Then
+            ElseIf (g_nActiveOperation = ACT_GENERAL) Then
                 MessageBox.Show("There is an operation in progress. Use Cancel Current Operation under the File menu and then try again.", "X9Tools Exit", MessageBoxButtons.OK, MessageBoxIcon.Question)
             End If
         Else

@@ -58,7 +58,7 @@ Partial Public Class Form1
     Private Sub TestExchangeReady_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TestExchangeReady.Click
         ' VPT754
         g_nActiveOperationResult = 0
-        g_nActiveOperation = 0
+        g_nActiveOperation = ACT_NONE
         ' The progress status is cleared here and again at the end of the handler, on both the
         ' file and no-file paths, so a status from one run is not seen by the next.
         ax9obj.ProgressStatus = CType(0, X9ProgressStatus)
@@ -68,9 +68,9 @@ Partial Public Class Form1
             Dim strReport As String
             strReport = ""
             Dim hInstance As IntPtr
-            ' g_nActiveOperation is 1 only from here to the end of this handler, and this is the
+            ' g_nActiveOperation is ACT_TEST only from here to the end of this handler, and this is the
             ' only operation that sets it.
-            g_nActiveOperation = 1
+            g_nActiveOperation = ACT_TEST
             ' StartProgressDialog takes the module instance of this executable as a 32-bit
             ' Integer, which is why the handle is converted with ToInt32.
             hInstance = Marshal.GetHINSTANCE(System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0))
@@ -98,7 +98,7 @@ Partial Public Class Form1
         Else
             MessageBox.Show("A file has not been selected", "Test Exchange Ready")
         End If
-        g_nActiveOperation = 0
+        g_nActiveOperation = ACT_NONE
         ax9obj.ProgressStatus = CType(0, X9ProgressStatus)
     End Sub
 
