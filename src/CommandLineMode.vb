@@ -82,26 +82,25 @@ Class CommandLineMode
         Try
             ' Index 0 is the program path, so arguments start at 1 and x_argcount is the last
             ' index.
-            Dim argss() As String = System.Environment.GetCommandLineArgs()
-            Dim appName As String = argss.GetValue(1)
+            Dim args() As String = System.Environment.GetCommandLineArgs()
 
-            x_argcount = argss.GetLength(0) - 1
+            x_argcount = args.GetLength(0) - 1
             For x_count = 1 To x_argcount
-                arg_argument = argss.GetValue(x_count)
+                arg_argument = args.GetValue(x_count)
 
                 ' The second character picks the switch. -p, -r, -i, -a and -w take the next
                 ' argument as their value, -d takes none, and other letters are ignored.
                 If arg_argument(0) = "-" Then
                     If arg_argument(1) = "p" Then
                         If x_count + 1 <= x_argcount Then
-                            s_pick = argss.GetValue(x_count + 1)
+                            s_pick = args.GetValue(x_count + 1)
                             bl_collect_pick_file = True
                         End If
                     End If
 
                     If arg_argument(1) = "r" Then
                         If x_count + 1 <= x_argcount Then
-                            s_report = argss.GetValue(x_count + 1)
+                            s_report = args.GetValue(x_count + 1)
                             bl_collect_report_file = True
                         End If
                     End If
@@ -110,7 +109,7 @@ Class CommandLineMode
                         If x_count + 1 <= x_argcount Then
                             ' The alternate ini name goes to both FIO and the globals before
                             ' settings are loaded.
-                            FIO.s_AlternateINI = argss.GetValue(x_count + 1)
+                            FIO.s_AlternateINI = args.GetValue(x_count + 1)
                             VBG.g_AlternateINI = FIO.s_AlternateINI
                             bl_collect_alternate_ini = True
                         End If
@@ -118,14 +117,14 @@ Class CommandLineMode
 
                     If arg_argument(1) = "a" Then
                         If x_count + 1 <= x_argcount Then
-                            s_aux = argss.GetValue(x_count + 1)
+                            s_aux = args.GetValue(x_count + 1)
                             bl_collect_aux_file2 = True
                         End If
                     End If
 
                     If arg_argument(1) = "w" Then
                         If x_count + 1 <= x_argcount Then
-                            s_workdir = argss.GetValue(x_count + 1)
+                            s_workdir = args.GetValue(x_count + 1)
                             bl_collect_source_dir_file = True
                         End If
                     End If
@@ -140,8 +139,8 @@ Class CommandLineMode
                     ' earlier. Putting -s after the function, source and destination keeps them
                     ' out of those slots.
                     If arg_argument(1) = "s" And x_count + 2 <= x_argcount Then
-                        Dim x_data As String = argss.GetValue(x_count + 1)
-                        s_setDataRecordCode = argss.GetValue(x_count + 2)
+                        Dim x_data As String = args.GetValue(x_count + 1)
+                        s_setDataRecordCode = args.GetValue(x_count + 2)
 
                         Select Case x_data.ToUpper
                             Case "CREATORDATE" : cl_T_CreatorDate = s_setDataRecordCode
@@ -351,7 +350,7 @@ Class CommandLineMode
                 & t_time2.ToLongTimeString & "]  "
 
             For x_count = 1 To x_argcount
-                s2 = s2 + " " + argss.GetValue(x_count)
+                s2 = s2 + " " + args.GetValue(x_count)
             Next
             VBG.logMessage(s2)
 

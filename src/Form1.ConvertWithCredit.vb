@@ -1,4 +1,3 @@
-Imports System.IO
 Imports MelsaRia.X9Lib
 Imports System.Runtime.InteropServices
 

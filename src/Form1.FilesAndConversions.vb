@@ -3,10 +3,6 @@ Imports System.Windows.Forms				'Application
 Imports MelsaRia.X9Lib				'X9Lib namespace
 
 Imports X9Tools.MelsaRia.Licensing.AmpLM			'TLicensingManager
-Imports X9Tools.MelsaRia.Support					'TItemConversion | CreditImage | TLogSeverity
-Imports X9Tools.Command_Line_Argument_Global_Class
-Imports X9Tools.MelsaRia.X9Globals
-Imports X9Tools.Teller2000.XLicensing				'TXLicensing
 
 
 Partial Public Class Form1
@@ -43,8 +39,6 @@ Partial Public Class Form1
 			' The chosen folder is also stored in the shared globals as the working directory for
 			' intermediary files.
 			VBG.g_ax9workingDir = T_SourceDir.Text
-			Dim myDirectory As New IO.DirectoryInfo(T_SourceDir.Text)
-			Dim myFiles() As IO.FileInfo = myDirectory.GetFiles
 		End If
 
 	End Sub
@@ -649,8 +643,6 @@ Partial Public Class Form1
 			Else
 				ax9obj.RepairImages = False
 			End If
-
-			Dim nRepairImages As Boolean = ax9obj.RepairImages
 
 			If (Me.B_ConvertNonABAtoCredit.Checked) Then
 				nConvertNonABAToCredit = 1

@@ -352,9 +352,6 @@ Partial Public Class Form1
         End If
         g_PresetsList.Add(strFilename)
 
-        Dim strSourceFilename As String = T_FileName.Text
-        Dim strSourceDir As String = T_SourceDir.Text
-
         F_LoadSettingsToGUI()
 
         ' The trailing space separates the preset name from the rest of the title.

@@ -21,11 +21,6 @@ Partial Public Class Form1
     ''' this must run first or the previous run's values get saved.
     ''' </summary>
     Public Sub F_SaveGUISettings()
-        Try
-            Dim sDirname = Path.GetDirectoryName(Me.T_FileName.Text)
-        Catch ex As Exception
-        End Try
-
         FIO.s_FileName = Me.T_FileName.Text
         FIO.s_DestinationFile = Me.T_NewDestFileName.Text
         FIO.s_AuxFileName = Me.T_AuxFileName.Text

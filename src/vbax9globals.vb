@@ -31,8 +31,6 @@ Public Class vbax9globals
                 If Me.g_LogFile.Chars(j) = ":" Then
                     If Me.g_LogFile.Chars(j + 1) = "\" Then
                         strComplete = Me.g_LogFile
-                    Else
-                        Dim jj = j + 1
                     End If
                     j = t
                 End If
