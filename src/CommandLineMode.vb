@@ -481,7 +481,7 @@ Class CommandLineMode
             Dim i_encoding As Integer
             Dim i_ByteOrder As Integer
             Dim i_TiffByteOrder As Integer
-            Dim b_TiffByteOrder As X9ByteOrder
+            Dim x_TiffByteOrder As X9ByteOrder
             Dim i_federalFormat As Integer
             Dim i_convertImages As Integer
             Dim i_convertNonABAtoCredit As Integer
@@ -506,9 +506,9 @@ Class CommandLineMode
             End If
 
             If cl_C_TIFFByteOrder = "Intel" Then
-                b_TiffByteOrder = X9ByteOrder.Intel
+                x_TiffByteOrder = X9ByteOrder.Intel
             Else
-                b_TiffByteOrder = X9ByteOrder.Motorola
+                x_TiffByteOrder = X9ByteOrder.Motorola
             End If
 
             ' Only the exact text "False" turns federal format off. Empty, missing or any other
@@ -629,14 +629,14 @@ Class CommandLineMode
                         x_resp = ax9obj.Balance(s_source)
 
                     Case "ConvertWithCreditRecord"
-                        Dim xx As New ConvertWithCreditRecord(ax9obj, cl_T_CreditFrontImagePath, cl_T_CreditRearImagePath)
-                        x_resp = xx.ParseCreditRecordAndConvert(s_source, CType(i_encoding, X9CharType), CType(i_ByteOrder, X9ByteOrder), CType(b_TiffByteOrder, X9ByteOrder), _
+                        Dim creditConverter As New ConvertWithCreditRecord(ax9obj, cl_T_CreditFrontImagePath, cl_T_CreditRearImagePath)
+                        x_resp = creditConverter.ParseCreditRecordAndConvert(s_source, CType(i_encoding, X9CharType), CType(i_ByteOrder, X9ByteOrder), x_TiffByteOrder, _
                                       CBool(i_convertImages), CBool(i_convertNonABAtoCredit), cl_T_SetInputData, s_ver, version, s_resultMsg)
 
 
                     Case "ConvertFrom937"
                         x_resp = ax9obj.ConvertFrom937Ex(s_source, CType(i_encoding, X9CharType), _
-                                    CType(i_ByteOrder, X9ByteOrder), CType(b_TiffByteOrder, X9ByteOrder), CBool(i_convertImages), _
+                                    CType(i_ByteOrder, X9ByteOrder), x_TiffByteOrder, CBool(i_convertImages), _
                                     CBool(i_convertNonABAtoCredit), cl_T_SetInputData, s_ver, version)
                         ' Every positive result from ConvertFrom937Ex gets its own message with
                         ' the detail text returned in s_ver. It is negated so the generic error
@@ -654,7 +654,7 @@ Class CommandLineMode
 
                     Case "ConvertFromCsv", "ConvertFromCSV"
                         x_resp = ax9obj.ConvertFromCsv(s_source, CType(i_encoding, X9CharType), _
-                                    CType(i_ByteOrder, X9ByteOrder), CType(b_TiffByteOrder, X9ByteOrder))
+                                    CType(i_ByteOrder, X9ByteOrder), x_TiffByteOrder)
 
                     Case "ConvertFromNsf", "ConvertFromNSF"
                         x_resp = ax9obj.ConvertFromNsf(s_source, cl_T_DestinationRouting, cl_T_CreatorRouting, _
@@ -821,7 +821,7 @@ Class CommandLineMode
 
                     Case "LimitBundle", "LimitBundles"
                         x_resp = ax9obj.LimitBundles(s_source, CType(i_encoding, X9CharType), _
-                                    CType(i_ByteOrder, X9ByteOrder), CType(b_TiffByteOrder, X9ByteOrder), _
+                                    CType(i_ByteOrder, X9ByteOrder), x_TiffByteOrder, _
                                     CBool(i_convertImages), CBool(i_convertNonABAtoCredit))
 
                     Case "ListCopy"
@@ -833,10 +833,10 @@ Class CommandLineMode
                     Case "Merge"
                         x_resp = ax9obj.Merge(s_source)
                     Case "MergeBundle", "MergeBundles"
-                        x_resp = ax9obj.MergeBundles(s_source, CType(i_encoding, X9CharType), CType(i_ByteOrder, X9ByteOrder), CType(b_TiffByteOrder, X9ByteOrder), CBool(i_convertImages), CBool(i_convertNonABAtoCredit))
+                        x_resp = ax9obj.MergeBundles(s_source, CType(i_encoding, X9CharType), CType(i_ByteOrder, X9ByteOrder), x_TiffByteOrder, CBool(i_convertImages), CBool(i_convertNonABAtoCredit))
                     Case "MergeCashLetter", "MergeCashLetters"
                         x_resp = ax9obj.MergeCashLetters(s_source, CType(i_encoding, X9CharType),
-                                    CType(i_ByteOrder, X9ByteOrder), CType(b_TiffByteOrder, X9ByteOrder), CBool(i_convertImages), CBool(i_convertNonABAtoCredit))
+                                    CType(i_ByteOrder, X9ByteOrder), x_TiffByteOrder, CBool(i_convertImages), CBool(i_convertNonABAtoCredit))
 
                     Case "MergeList", "MergeFiles"
                         x_resp = ax9obj.MergeFiles(s_source, CType(i_encoding, X9CharType),

@@ -68,11 +68,11 @@ Public Class ConvertWithCreditRecord
         Dim fileToConvert As String = deleteLib.DestinationFile
 
         If Not String.IsNullOrWhiteSpace(inputData) Then
-            Dim x9Lib2 As New X9Lib()
-            x9Lib2.WorkingDirectory = delRecsFolder
-            x9Lib2.DestinationFile = Path.Combine(convertFolder, fName)
+            Dim stripLib As New X9Lib()
+            stripLib.WorkingDirectory = delRecsFolder
+            stripLib.DestinationFile = Path.Combine(convertFolder, fName)
 
-            returned = x9Lib2.ConvertFrom937Ex(fileToConvert, encoding, byteOrder, tifByteOrder, convertImages, nonABAtoCredit, inputData, data, length)
+            returned = stripLib.ConvertFrom937Ex(fileToConvert, encoding, byteOrder, tifByteOrder, convertImages, nonABAtoCredit, inputData, data, length)
             ' Only positive results stop the run here; any other non-success result carries on to
             ' the next step.
             If returned > 0 Then
@@ -82,7 +82,7 @@ Public Class ConvertWithCreditRecord
             If returned = X9Result.Success Then
                 message = String.Format("{0}{1}X9 convert to remove records completed successfully. {2}.", message, Environment.NewLine, data)
             End If
-            fileToConvert = x9Lib2.DestinationFile
+            fileToConvert = stripLib.DestinationFile
         End If
         ' Cleared so the destination conversion strips no further records.
         inputData = String.Empty
@@ -97,8 +97,8 @@ Public Class ConvertWithCreditRecord
             If returned = X9Result.Success Then
                 message = String.Format("{0}{1}X9 convert to destination format {2} records completed successfully. {3}", message, Environment.NewLine, _x9Lib.VersionDestRecord61, data)
 
-                Dim x931 = New X9Lib() With {.WorkingDirectory = _x9Lib.WorkingDirectory}
-                returned = x931.Balance(_x9Lib.DestinationFile)
+                Dim balanceLib = New X9Lib() With {.WorkingDirectory = _x9Lib.WorkingDirectory}
+                returned = balanceLib.Balance(_x9Lib.DestinationFile)
                 If (returned <> X9Result.Success) Then
                     message = String.Format("{0}{1}Final converted file {2} failed balance operation. Error {3}.", message, Environment.NewLine, _x9Lib.DestinationFile, returned)
                 Else
@@ -124,10 +124,10 @@ Public Class ConvertWithCreditRecord
     Private Function CopyCreditImage(toFolder As String) As Boolean
         Try
             If Not String.IsNullOrWhiteSpace(_creditFrontImagePath) Then
-                File.Copy(_creditFrontImagePath, String.Format("{0}\\{1}", toFolder, "front61.tif"), True)
+                File.Copy(_creditFrontImagePath, String.Format("{0}\{1}", toFolder, "front61.tif"), True)
             End If
             If Not String.IsNullOrWhiteSpace(_creditRearImagePath) Then
-                File.Copy(_creditRearImagePath, String.Format("{0}\\{1}", toFolder, "back61.tif"), True)
+                File.Copy(_creditRearImagePath, String.Format("{0}\{1}", toFolder, "back61.tif"), True)
             End If
             Return True
         Catch ex As Exception

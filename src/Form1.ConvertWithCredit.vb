@@ -4,19 +4,13 @@ Imports System.Runtime.InteropServices
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region "Declarations and some XML access code"
-
-
-#End Region
-
 #Region "Convert With Credit - code"
 
-    Private Sub btnConvertWithCredit_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConvertWithCredit.Click
+    Private Sub btnConvertWithCredit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConvertWithCredit.Click
 
-        ' We will pass this stuff... bad form in .net
-        Dim CannedCharType As Integer
-        Dim CannedOrder As Integer
-        Dim CannedTIFFOrder As Integer
+        Dim nEncoding As Integer
+        Dim nByteOrder As Integer
+        Dim nTIFFByteOrder As Integer
         Dim convertImages As Integer
         Dim convertNonABA As Integer
 
@@ -24,13 +18,13 @@ Partial Public Class Form1
 
             ' SelectedIndex is zero-based, so the first list entry is passed as 1; with nothing
             ' selected the value becomes 0.
-            CannedCharType = C_Encoding.SelectedIndex + 1
-            CannedOrder = C_ByteOrder.SelectedIndex + 1
-            CannedTIFFOrder = C_TIFFByteOrder.SelectedIndex + 1
+            nEncoding = C_Encoding.SelectedIndex + 1
+            nByteOrder = C_ByteOrder.SelectedIndex + 1
+            nTIFFByteOrder = C_TIFFByteOrder.SelectedIndex + 1
             Dim strErrorReport As String = ""
             Dim nResults As Integer
             Dim nErrorCount As Integer
-            Dim strFirstNonAbaTiff As String
+            Dim strMessage As String = ""
 
             ' Stays 0 until the call below returns; it becomes 1 whether the conversion succeeded
             ' or failed.
@@ -50,9 +44,6 @@ Partial Public Class Form1
                 ax9obj.RepairImages = True
             Else
                 ax9obj.RepairImages = False 'default
-            End If
-
-            If ax9obj.RepairImages = True Then
             End If
 
             If B_ConvertNonABAtoCredit.Checked = True Then
@@ -76,14 +67,14 @@ Partial Public Class Form1
 
             Me.Cursor = Cursors.WaitCursor
 
-            Dim ConvertThread As New ConvertWithCreditRecord(ax9obj, Me.T_CreditFrontImage.Text, Me.T_CreditRearImage.Text)
+            Dim creditConverter As New ConvertWithCreditRecord(ax9obj, Me.T_CreditFrontImage.Text, Me.T_CreditRearImage.Text)
 
             ' This runs on the UI thread and blocks until done, which is why the wait cursor is
             ' set first and the progress dialog is stopped only after it returns.
-            nResults = ConvertThread.ParseCreditRecordAndConvert(T_FileName.Text, CannedCharType, CannedOrder, _
-                                                        CannedTIFFOrder, convertImages, convertNonABA, _
+            nResults = creditConverter.ParseCreditRecordAndConvert(T_FileName.Text, nEncoding, nByteOrder, _
+                                                        nTIFFByteOrder, convertImages, convertNonABA, _
                                                         Me.T_SetInputData.Text, _
-                                                        strErrorReport, nErrorCount, strFirstNonAbaTiff)
+                                                        strErrorReport, nErrorCount, strMessage)
 
             Me.Cursor = Cursors.Default
 
