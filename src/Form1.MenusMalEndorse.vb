@@ -374,8 +374,8 @@ Partial Public Class Form1
     Private Sub MenuLoadPresets_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuLoadPresets.Click
         Dim strFilename As String = ""
 
-        g_LoadPresetDialog.FileName = g_nINIFilename
-        g_LoadPresetDialog.InitialDirectory = g_nINIDirectory
+        g_LoadPresetDialog.FileName = g_strPresetsFilename
+        g_LoadPresetDialog.InitialDirectory = g_strPresetsDirectory
         g_LoadPresetDialog.Title = "Load Presets File"
         g_LoadPresetDialog.Filter = "XPR Files|*.XPR|All Files|*.*"
 
@@ -384,12 +384,12 @@ Partial Public Class Form1
         Else
             ' Cancelling clears the remembered name, so the next Load or Save dialog opens with no
             ' file preselected.
-            g_nINIFilename = ""
+            g_strPresetsFilename = ""
             Exit Sub
         End If
 
-        g_nINIDirectory = g_LoadPresetDialog.InitialDirectory
-        g_nINIFilename = strFilename
+        g_strPresetsDirectory = g_LoadPresetDialog.InitialDirectory
+        g_strPresetsFilename = strFilename
 
         LoadPresets(strFilename)
     End Sub
@@ -400,8 +400,8 @@ Partial Public Class Form1
         Dim strFilename As String = ""
         Dim strTitle As String = ""
 
-        g_SavePresetDialog.FileName = g_nINIFilename
-        g_SavePresetDialog.InitialDirectory = g_nINIDirectory
+        g_SavePresetDialog.FileName = g_strPresetsFilename
+        g_SavePresetDialog.InitialDirectory = g_strPresetsDirectory
         g_SavePresetDialog.CheckFileExists = False
         g_SavePresetDialog.OverwritePrompt = True
         g_SavePresetDialog.Title = "Save Presets File"
@@ -410,12 +410,12 @@ Partial Public Class Form1
         If g_SavePresetDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             strFilename = g_SavePresetDialog.FileName
         Else
-            g_nINIFilename = ""
+            g_strPresetsFilename = ""
             Exit Sub
         End If
 
-        g_nINIDirectory = g_SavePresetDialog.InitialDirectory
-        g_nINIFilename = strFilename
+        g_strPresetsDirectory = g_SavePresetDialog.InitialDirectory
+        g_strPresetsFilename = strFilename
 
         ' Form values must be copied into the settings before writing. Otherwise the file would
         ' hold the values from the last load.

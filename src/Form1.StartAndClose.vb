@@ -28,7 +28,6 @@ Partial Public Class Form1
     Private CLM As New CommandLineMode(ax9obj, VBG, FIO)
 
     Private g_nActiveOperation As Integer = 0
-    Private g_nAbortApplication As Integer = 0
     Private g_nActiveOperationResult As Integer = 0
 
     Private g_nSaveINIFlag As Integer = 0
@@ -36,8 +35,8 @@ Partial Public Class Form1
     Private g_nAMPLibLicenseFlag As Integer = 0
     Private g_nActiveLicenseFlag As Integer = 0
     Private g_nActiveHelpEnable As Integer = 1
-    Private g_nINIDirectory As String = "c:\Program Files\melsaria\X9Tools\bin"
-    Private g_nINIFilename As String = ""
+    Private g_strPresetsDirectory As String = "c:\Program Files\melsaria\X9Tools\bin"
+    Private g_strPresetsFilename As String = ""
 
     Private g_ofdSelectSourceDialog As New OpenFileDialog
     Private g_sfdSelectDestinationDialog As New SaveFileDialog
@@ -97,8 +96,8 @@ Partial Public Class Form1
 
         ' Replaces the hard-coded default, so the ini folder is always the per-user application
         ' data folder.
-        g_nINIDirectory = VBG.g_originalDir
-        g_nINIFilename = ""
+        g_strPresetsDirectory = VBG.g_originalDir
+        g_strPresetsFilename = ""
 
         VBG.g_ax9workingDir = ""
         VBG.g_AlternateINI = ""

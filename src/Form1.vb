@@ -7,12 +7,6 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' MenuItem belongs to the older MainMenu model. It is separate from the ToolStripMenuItem tree
-    ''' under MenuStrip1, and handlers wired to one do not fire for the other.
-    ''' </summary>
-    Private fileMenu As System.Windows.Forms.MenuItem
-
-    ''' <summary>
     ''' Const values are substituted at compile time wherever they are used. Because this one is
     ''' Private, only this assembly depends on it.
     ''' </summary>
@@ -244,10 +238,6 @@ Partial Public Class Form1
     Friend WithEvents Label23 As System.Windows.Forms.Label
     Friend WithEvents T_SetInputData As System.Windows.Forms.TextBox
     Friend WithEvents SortBofD As System.Windows.Forms.Button
-    ''' <summary>
-    ''' Also a MainMenu-style MenuItem, separate from FileToolStripMenuItem in the MenuStrip.
-    ''' </summary>
-    Friend WithEvents MenuFile As System.Windows.Forms.MenuItem
 
 
 #End Region
