@@ -556,7 +556,7 @@ Partial Public Class Form1
     Private Sub B_Endorse937_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_Endorse937.Click
         Dim strX9ValueString As String
         Dim lX9RtnValue As Long, lNumTimesToEndorse As Int32
-        Dim dEndorseBottomValue As Double = 0.0#, dEndorseTopValue As Double = 0.0#, dEndorseRightValue As Double = 0.0#, dEndorseLeftValue As Double = 0.0#, dTempStore As Double = 0.0#
+        Dim dEndorseHeightValue As Double = 0.0#, dEndorseWidthValue As Double = 0.0#, dEndorseBottomValue As Double = 0.0#, dEndorseRightValue As Double = 0.0#, dTempStore As Double = 0.0#
         Dim strErrorDesc As String
         Dim strRetMessage As String
         Dim iEndorseTypeIndex As Integer
@@ -624,7 +624,7 @@ Partial Public Class Form1
             Else
                 dTempStore = 0.0#
             End If
-            dEndorseBottomValue = dTempStore
+            dEndorseHeightValue = dTempStore
             strX9ValueString = T_EndorseWidth.Text
             If strX9ValueString.Length > 0 Then
                 Try
@@ -635,7 +635,7 @@ Partial Public Class Form1
             Else
                 dTempStore = 0.0#
             End If
-            dEndorseTopValue = dTempStore
+            dEndorseWidthValue = dTempStore
             strX9ValueString = T_EndorseRight.Text
             If strX9ValueString.Length > 0 Then
                 Try
@@ -646,10 +646,7 @@ Partial Public Class Form1
             Else
                 dTempStore = 0.0#
             End If
-            ' The text boxes feed the margin variables crosswise: Height goes to the bottom value,
-            ' Width to top, Right to left and Bottom to right. SetEndorseDimensions then takes
-            ' them in top, bottom, left, right order, so changing either side means changing both.
-            dEndorseLeftValue = dTempStore
+            dEndorseRightValue = dTempStore
             strX9ValueString = T_EndorseBottom.Text
             If strX9ValueString.Length > 0 Then
                 Try
@@ -660,8 +657,8 @@ Partial Public Class Form1
             Else
                 dTempStore = 0.0#
             End If
-            dEndorseRightValue = dTempStore
-            lX9RtnValue = ax9obj.SetEndorseDimensions(dEndorseTopValue, dEndorseBottomValue, dEndorseLeftValue, dEndorseRightValue)
+            dEndorseBottomValue = dTempStore
+            lX9RtnValue = ax9obj.SetEndorseDimensions(dEndorseWidthValue, dEndorseHeightValue, dEndorseRightValue, dEndorseBottomValue)
             Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
             ' Only this result is checked. The return values of SetEndorseOptions and
             ' SetEndorseDimensions are overwritten, and zero counts as success.
