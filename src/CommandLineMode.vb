@@ -441,9 +441,6 @@ Class CommandLineMode
                 i_FileSetIndex = 1
             End Try
 
-
-            Dim fileSetIndex As Integer = i_FileSetIndex
-
             Dim sortStartItem As Integer
             Try
                 sortStartItem = Convert.ToInt32(cl_T_SortStartItem)
@@ -696,14 +693,14 @@ Class CommandLineMode
                     ' overwritten.
                     Case "Endorse937"
 
-                        Dim B_endorseType As Integer
+                        Dim i_endorseType As Integer
                         Try
-                            B_endorseType = Convert.ToInt32(cl_T_BankEndorse)
+                            i_endorseType = Convert.ToInt32(cl_T_BankEndorse)
                         Catch ex As Exception
-                            B_endorseType = 0
+                            i_endorseType = 0
                         End Try
 
-                        x_resp = ax9obj.SetEndorseOptions(CType(B_endorseType, X9EndorseType), cl_T_EndorseFontStyle, _
+                        x_resp = ax9obj.SetEndorseOptions(CType(i_endorseType, X9EndorseType), cl_T_EndorseFontStyle, _
                                                           cl_T_EndorseDrawingOptions)
 
                         ' Empty or unparsable dimensions become 0.0. Double.Parse uses the current
@@ -869,7 +866,7 @@ Class CommandLineMode
                                                      i_field_Number, i_occurrence_Number, cl_T_SetInputData)
 
                     Case "Sort"
-                        x_resp = ax9obj.Sort(s_source, CType(i_FileSetIndex, Integer))
+                        x_resp = ax9obj.Sort(s_source, i_FileSetIndex)
 
                     Case "SortBofD"
                         x_resp = ax9obj.SortBofd(s_source, i_FileSetIndex, s_aux)
@@ -920,7 +917,7 @@ Class CommandLineMode
                     Case "Template"
                         x_resp = ax9obj.Template(s_source, cl_T_DestinationRouting, cl_T_CreatorRouting, _
                                                  i_cashLetter_id, i_bundle_id, i_item_id, i_record_Number, _
-                                                 i_field_Number, cl_T_ReturnCodeData, fileSetIndex)
+                                                 i_field_Number, cl_T_ReturnCodeData, i_FileSetIndex)
 
 
                     Case "TestAddDup"

@@ -255,7 +255,7 @@ Partial Public Class Form1
         Dim bConvertImages, rc, bConvertNonABAtoCredit As Integer
         Dim nX9CharType As Integer
         Dim nX9ByteOrder As Integer
-        Dim b4321 As Integer
+        Dim nTIFFByteOrder As Integer
 
         ' Combo indexes are shifted by one, so the first entry maps to library value 1. With no
         ' entry selected, SelectedIndex is -1 and the value passed is 0. For example, the third
@@ -264,7 +264,7 @@ Partial Public Class Form1
         nX9CharType = C_Encoding.SelectedIndex + 1
         nX9ByteOrder = C_ByteOrder.SelectedIndex + 1
         ' The TIFF byte order takes the same shift.
-        b4321 = C_TIFFByteOrder.SelectedIndex + 1
+        nTIFFByteOrder = C_TIFFByteOrder.SelectedIndex + 1
         g_nActiveOperationResult = 0
         If T_FileName.Text.Length > 0 Then
 
@@ -290,7 +290,7 @@ Partial Public Class Form1
 
             Me.Cursor = Cursors.WaitCursor
 
-            rc = ax9obj.MergeCashLetters(T_FileName.Text, nX9CharType, nX9ByteOrder, CInt(b4321), bConvertImages, bConvertNonABAtoCredit)
+            rc = ax9obj.MergeCashLetters(T_FileName.Text, nX9CharType, nX9ByteOrder, nTIFFByteOrder, bConvertImages, bConvertNonABAtoCredit)
 
             Me.Cursor = Cursors.Default
             ' The Try covers only the result messages and GetMessage, not MergeCashLetters itself.
@@ -328,11 +328,11 @@ Partial Public Class Form1
         Dim bConvertImages, rc, bConvertNonABAtoCredit As Integer
         Dim nX9CharType As Integer
         Dim nX9ByteOrder As Integer
-        Dim b4321 As Integer
+        Dim nTIFFByteOrder As Integer
 
         nX9CharType = C_Encoding.SelectedIndex + 1
         nX9ByteOrder = C_ByteOrder.SelectedIndex + 1
-        b4321 = C_TIFFByteOrder.SelectedIndex + 1
+        nTIFFByteOrder = C_TIFFByteOrder.SelectedIndex + 1
         g_nActiveOperationResult = 0
         If T_FileName.Text.Length > 0 Then
 
@@ -355,7 +355,7 @@ Partial Public Class Form1
 
             Me.Cursor = Cursors.WaitCursor
 
-            rc = ax9obj.MergeBundles(T_FileName.Text, nX9CharType, nX9ByteOrder, CInt(b4321), bConvertImages, bConvertNonABAtoCredit)
+            rc = ax9obj.MergeBundles(T_FileName.Text, nX9CharType, nX9ByteOrder, nTIFFByteOrder, bConvertImages, bConvertNonABAtoCredit)
 
             Me.Cursor = Cursors.Default
             If rc = 0 Then
@@ -387,11 +387,9 @@ Partial Public Class Form1
         Dim bConvertImages, rc, bConvertNonABAtoCredit As Integer
         Dim nX9CharType As Integer
         Dim nX9ByteOrder As Integer
-        Dim b4321 As Boolean
 
         nX9CharType = C_Encoding.SelectedIndex + 1
         nX9ByteOrder = C_ByteOrder.SelectedIndex + 1
-        b4321 = (C_TIFFByteOrder.SelectedIndex = 1)
         g_nActiveOperationResult = 0
         If T_FileName.Text.Length > 0 Then
 
@@ -451,11 +449,9 @@ Partial Public Class Form1
         Dim bConvertImages, rc, bConvertNonABAtoCredit As Integer
         Dim nX9CharType As Integer
         Dim nX9ByteOrder As Integer
-        Dim b4321 As Boolean
 
         nX9CharType = C_Encoding.SelectedIndex + 1
         nX9ByteOrder = C_ByteOrder.SelectedIndex + 1
-        b4321 = (C_TIFFByteOrder.SelectedIndex = 1)
         g_nActiveOperationResult = 0
         If T_FileName.Text.Length > 0 Then
 
@@ -545,11 +541,11 @@ Partial Public Class Form1
         Dim bConvertImages, bConvertNonABAtoCredit, rc As Integer
         Dim nX9CharType As Integer
         Dim nX9ByteOrder As Integer
-        Dim b4321 As Integer
+        Dim nTIFFByteOrder As Integer
 
         nX9CharType = C_Encoding.SelectedIndex + 1
         nX9ByteOrder = C_ByteOrder.SelectedIndex + 1
-        b4321 = C_TIFFByteOrder.SelectedIndex + 1
+        nTIFFByteOrder = C_TIFFByteOrder.SelectedIndex + 1
         g_nActiveOperationResult = 0
         If T_FileName.Text.Length > 0 Then
 
@@ -583,7 +579,7 @@ Partial Public Class Form1
             ax9obj.SequenceNumber = T_Sequence.Text
             Me.Cursor = Cursors.WaitCursor
 
-            rc = ax9obj.LimitBundles(T_FileName.Text, nX9CharType, nX9ByteOrder, CInt(b4321), bConvertImages, bConvertNonABAtoCredit)
+            rc = ax9obj.LimitBundles(T_FileName.Text, nX9CharType, nX9ByteOrder, nTIFFByteOrder, bConvertImages, bConvertNonABAtoCredit)
 
             Me.Cursor = Cursors.Default
             If rc = 0 Then
