@@ -478,7 +478,7 @@ Partial Public Class Form1
     ''' exist yet. A file picked here updates ax9obj through T_ReportFile_TextChanged.
     ''' </summary>
     Private Sub ReportFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportFile.Click
-        Dim FileSaveDialog1 As New OpenFileDialog
+        Dim fileDialog As New OpenFileDialog
         Dim dialogDir As String = ""
         ' GetDirectoryName throws on an empty or malformed path. The empty fallback leaves the
         ' dialog in its default folder.
@@ -490,17 +490,17 @@ Partial Public Class Form1
             dialogDir = ""
         End Try
 
-        FileSaveDialog1.Title = "Open"
+        fileDialog.Title = "Open"
 
-        FileSaveDialog1.Filter = "All Files|*.*"
+        fileDialog.Filter = "All Files|*.*"
 
 
-        FileSaveDialog1.InitialDirectory = dialogDir
-        FileSaveDialog1.CheckFileExists = False
+        fileDialog.InitialDirectory = dialogDir
+        fileDialog.CheckFileExists = False
         g_nActiveOperationResult = 0
 
-        If (FileSaveDialog1.ShowDialog() = DialogResult.OK) Then
-            Me.T_ReportFile.Text = FileSaveDialog1.FileName
+        If (fileDialog.ShowDialog() = DialogResult.OK) Then
+            Me.T_ReportFile.Text = fileDialog.FileName
         End If
 
     End Sub
@@ -510,7 +510,7 @@ Partial Public Class Form1
     ''' through T_PickFile_TextChanged.
     ''' </summary>
     Private Sub PickFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PickFile.Click
-        Dim FileSaveDialog1 As New OpenFileDialog
+        Dim fileDialog As New OpenFileDialog
         Dim dialogDir As String = ""
         Try
 
@@ -520,17 +520,17 @@ Partial Public Class Form1
             dialogDir = ""
         End Try
 
-        FileSaveDialog1.Title = "Open"
+        fileDialog.Title = "Open"
 
-        FileSaveDialog1.Filter = "All Files|*.*"
+        fileDialog.Filter = "All Files|*.*"
 
 
-        FileSaveDialog1.InitialDirectory = dialogDir
-        FileSaveDialog1.CheckFileExists = False
+        fileDialog.InitialDirectory = dialogDir
+        fileDialog.CheckFileExists = False
         g_nActiveOperationResult = 0
 
-        If (FileSaveDialog1.ShowDialog() = DialogResult.OK) Then
-            Me.T_PickFile.Text = FileSaveDialog1.FileName
+        If (fileDialog.ShowDialog() = DialogResult.OK) Then
+            Me.T_PickFile.Text = fileDialog.FileName
         End If
 
     End Sub

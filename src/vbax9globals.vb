@@ -17,8 +17,8 @@ Public Class vbax9globals
 
     Public Sub logMessage(ByVal msg As String)
         Dim strComplete As String = ""
-        Dim sinfo As FileStream
-        Dim filters As StreamWriter
+        Dim stream As FileStream
+        Dim writer As StreamWriter
         Dim arr() As String
 
         Dim t As Integer = Len(Me.g_LogFile)
@@ -55,18 +55,18 @@ Public Class vbax9globals
         If Me.g_LogEnable And strComplete <> "" Then
             Try
                 ' Append creates the file when absent and otherwise adds to its end.
-                sinfo = New FileStream(strComplete, FileMode.Append)
-                filters = New StreamWriter(sinfo)
+                stream = New FileStream(strComplete, FileMode.Append)
+                writer = New StreamWriter(stream)
 
                 ' Each LF-separated line is written indented by five spaces.
                 arr = msg.Split(ControlChars.Lf)
                 Dim i As Integer
                 For i = 0 To arr.GetLength(0) - 1
-                    filters.WriteLine("     " + arr.GetValue(i))
+                    writer.WriteLine("     " + arr.GetValue(i))
                 Next
 
-                filters.Close()
-                sinfo.Close()
+                writer.Close()
+                stream.Close()
             Catch exy As FileNotFoundException
                 ' Failures are reported only when g_GUIMode is 1; otherwise they are dropped.
                 If g_GUIMode = 1 Then MessageBox.Show("Log File Creation Failure: " + strComplete, "X9 Tools Log Message Error")
@@ -80,23 +80,23 @@ Public Class vbax9globals
 
     Public Sub writeResultsMessage(ByVal resultsFilename As String, ByVal msg As String)
         Dim strComplete As String = resultsFilename
-        Dim sinfo As FileStream
-        Dim filters As StreamWriter
+        Dim stream As FileStream
+        Dim writer As StreamWriter
         Dim arr() As String
 
         Try
             ' Create replaces any existing results file.
-            sinfo = New FileStream(strComplete, FileMode.Create)
-            filters = New StreamWriter(sinfo)
+            stream = New FileStream(strComplete, FileMode.Create)
+            writer = New StreamWriter(stream)
 
             arr = msg.Split(ControlChars.Lf)
             Dim i As Integer
             For i = 0 To arr.GetLength(0) - 1
-                filters.WriteLine(arr.GetValue(i))
+                writer.WriteLine(arr.GetValue(i))
             Next
 
-            filters.Close()
-            sinfo.Close()
+            writer.Close()
+            stream.Close()
         Catch exy As FileNotFoundException
             logMessage("Results file creation failure: " + resultsFilename)
         Catch exx As IOException
