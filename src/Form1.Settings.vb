@@ -592,76 +592,30 @@ Partial Public Class Form1
     ''' Passes the text through unchanged. Padding or length checks, if any, are left to ax9obj.
     ''' </summary>
     Private Sub T_CashLetterID_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T_CashLetterID.TextChanged
-        Dim theInput As String
         g_nActiveOperationResult = 0
-
-        Try
-            theInput = Me.T_CashLetterID.Text
-        Catch ex As System.FormatException
-            theInput = "                    "
-        End Try
-
-        ax9obj.CashLetterID = theInput
-
+        ax9obj.CashLetterID = Me.T_CashLetterID.Text
     End Sub
 
     Private Sub T_CreatorRouting_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T_CreatorRouting.TextChanged
-        Dim theInput As String
         g_nActiveOperationResult = 0
-
-        Try
-            theInput = Me.T_CreatorRouting.Text
-        Catch ex As System.FormatException
-            theInput = "                    "
-        End Try
-
-        ax9obj.CreatorRouting = theInput
-
+        ax9obj.CreatorRouting = Me.T_CreatorRouting.Text
     End Sub
 
     Private Sub T_Sequence_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T_Sequence.TextChanged
-        Dim theInput As String
         g_nActiveOperationResult = 0
-
-        Try
-            theInput = Me.T_Sequence.Text
-        Catch ex As System.FormatException
-            theInput = "                    "
-        End Try
-
-        ax9obj.SequenceNumber = theInput
-
+        ax9obj.SequenceNumber = Me.T_Sequence.Text
     End Sub
 
     Private Sub T_CreatorDate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T_CreatorDate.TextChanged
-        Dim theInput As String
         g_nActiveOperationResult = 0
-
-        Try
-            theInput = Me.T_CreatorDate.Text
-        Catch ex As System.FormatException
-            theInput = "                    "
-        End Try
-
-        ax9obj.CreatorDate = theInput
-
+        ax9obj.CreatorDate = Me.T_CreatorDate.Text
     End Sub
 
     ''' <summary>
     ''' Unlike the other handlers, this one leaves g_nActiveOperationResult as it is.
     ''' </summary>
     Private Sub T_DestinationRouting_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T_DestinationRouting.TextChanged
-
-        Dim theInput As String
-
-        Try
-            theInput = Me.T_DestinationRouting.Text
-        Catch ex As System.FormatException
-            theInput = "                    "
-        End Try
-
-        ax9obj.DestinationRouting = theInput
-
+        ax9obj.DestinationRouting = Me.T_DestinationRouting.Text
     End Sub
 
     ''' <summary>
