@@ -1,14 +1,7 @@
 #Region "Imports"
 
 Imports Microsoft.Win32
-Imports System.Threading
 Imports System.IO
-Imports System.IO.Compression
-Imports System.Security.Cryptography
-Imports System.ComponentModel
-Imports System.Security.Permissions
-Imports System.IO.Directory
-Imports System.Threading.Thread
 Imports MelsaRia.X9Lib.X9Lib
 Imports X9Tools.MelsaRia.Tools.Extensions
 
