@@ -12,10 +12,6 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
 
-#Region "Properties"
-
-#End Region
-
     ''' <summary>
     ''' Copies every screen value into FIO as text. FIO.F_SaveSettings writes whatever FIO holds, so
     ''' this must run first or the previous run's values get saved.
@@ -177,8 +173,6 @@ Partial Public Class Form1
     ' load user settings from the last run
     Public Function F_LoadSettingsToGUI() As Boolean
         Dim nTemp As Integer = 0
-        Dim s As String = ""
-        s = ""
 
         ' display saved user settings on the X9 Tools gui
         Me.T_FileName.Text = FIO.s_FileName

@@ -246,13 +246,5 @@ Partial Public Class Form1
     End Sub
 #End Region
 
-#Region " Windows Form Designer generated code "
-
-
-    'Required by the Windows Form Designer
-
-
-#End Region
-
 
 End Class
